@@ -1,0 +1,61 @@
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Linq;
+using System.Reflection;
+
+namespace dalreVex.Sync.Couchbase
+{
+    public static class ObjectExtensions
+    {
+        /// <summary>
+        /// Builds T by matching property keys to public field names. Unmatched keys such as "_id"
+        /// are ignored, and values are assigned without conversion.
+        /// </summary>
+        public static T ToObjectFields<T>(this IDictionary<string, object> source) where T : class, new()
+        {
+            T someObject = new T();
+            Type someObjectType = someObject.GetType();
+
+            foreach (var item in source)
+            {
+                FieldInfo property = someObjectType.GetField(item.Key);
+                if (property != null)
+                    property.SetValue(someObject, item.Value);
+            }
+
+            return someObject;
+        }
+
+        /// <summary>
+        /// Reads fields only, not properties. With the default flags, inherited fields are left
+        /// out.
+        /// </summary>
+        public static IDictionary<string, object> FieldsAsDictionary(this object source, BindingFlags bindingAttr = BindingFlags.DeclaredOnly | BindingFlags.Public | BindingFlags.Instance)
+        {
+            return source.GetType().GetFields(bindingAttr).ToDictionary
+            (
+                fieldInfo => fieldInfo.Name,
+                fieldInfo => fieldInfo.GetValue(source)
+            );
+        }
+
+        /// <summary>
+        /// True only for List&lt;T&gt; itself, not subclasses or other list types.
+        /// </summary>
+        public static bool IsGenericList(this object o)
+        {
+            Type oType = o.GetType();
+            return (oType.IsGenericType && (oType.GetGenericTypeDefinition() == typeof(List<>)));
+        }
+
+        /// <summary>
+        /// True only for Dictionary&lt;TKey, TValue&gt; itself.
+        /// </summary>
+        public static bool IsGenericDictionary(this object o)
+        {
+            Type oType = o.GetType();
+            return (oType.IsGenericType && (oType.GetGenericTypeDefinition() == typeof(Dictionary<,>)));
+        }
+    }
+}

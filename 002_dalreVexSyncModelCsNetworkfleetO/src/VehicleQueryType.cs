@@ -1,0 +1,13 @@
+namespace dalreVex.Sync.ModelCs.NetworkfleetObjects
+{
+    /// <summary>
+    /// Ways a vehicle can be chosen for a query.
+    /// </summary>
+    public enum VehicleQueryType
+    {
+        VehicleAlias,
+        VehicleSerialNumber,
+        VehicleLabel,
+        VehicleAll
+    }
+}

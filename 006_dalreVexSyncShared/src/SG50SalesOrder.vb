@@ -1,0 +1,36 @@
+Imports dalreVex.Sync.Model
+
+Public Class SG50SalesOrder
+    Public Shared Sub LoadSchema(ByVal dt As SchemaDataSet)
+        ' Clear first so that reloading the schema does not append duplicate columns.
+        dt.Clear()
+        ' Column for column this layout matches the quote layout, except for the number and date
+        ' labels and the * marks on Customer and Line: Item.
+        dt.Schema.AddSchemaRow("", 0, False, 9, False, "Customer ‡*", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 10, False, "Sales Order Number", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 11, False, "Ship To Name ‡", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 12, False, "Ship To Address 1", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 13, False, "Ship To Address 2", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 14, False, "Ship To City", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 15, False, "Ship To State", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 16, False, "Ship To Zip", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 17, False, "Ship To Country", 4)
+        ' Sales Order Date and Ship By Date use 3, like every date column in these layouts.
+        dt.Schema.AddSchemaRow("", 0, False, 18, False, "Sales Order Date", 3)
+        dt.Schema.AddSchemaRow("", 0, False, 19, False, "Ship By Date", 3)
+        dt.Schema.AddSchemaRow("", 0, False, 20, False, "Drop Ship", 0)
+        dt.Schema.AddSchemaRow("", 0, False, 21, False, "Customer PO", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 22, False, "Ship Via ‡", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 23, False, "Terms Description", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 24, False, "Sales Representative ‡", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 25, False, "Account ‡", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 26, False, "Sales Tax Code ‡", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 27, False, "Line: Quantity", 2)
+        dt.Schema.AddSchemaRow("", 0, False, 28, False, "Line: Item ‡*", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 29, False, "Line: Description", 4)
+        dt.Schema.AddSchemaRow("", 0, False, 30, False, "Line: Unit Price", 2)
+        dt.Schema.AddSchemaRow("", 0, False, 31, False, "Line: Tax", 2)
+        dt.Schema.AddSchemaRow("", 0, False, 32, False, "Line: Amount", 2)
+        dt.Schema.AddSchemaRow("", 0, False, 33, False, "Line: Job ‡", 4)
+    End Sub
+End Class

@@ -1,0 +1,49 @@
+Partial Class JobForm
+    Inherits BaseForm
+
+    Friend WithEvents JobNameTextBox As TextBoxCustom
+    Friend WithEvents FormBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents FormDataSet As dalreVex.Sync.Model.FormDataSet
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents treeResults As TreeViewCustom
+    Friend WithEvents DataGridView1 As DataGridViewCustom
+    Friend WithEvents SchemaBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents SchemaDataSet As dalreVex.Sync.Model.SchemaDataSet
+    Friend WithEvents ScreenDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents JobNameLabel As LabelCustom
+    Friend WithEvents IncludeDateInFileNameCheckBox As CheckBoxCustom
+    Friend WithEvents ExportPathLabel As LabelCustom
+    Friend WithEvents ExportPathTextBox As TextBoxCustom
+    Friend WithEvents ExportTypeLabel As LabelCustom
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents RepeatsDataGridViewCheckBoxColumn As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents ToLabel As LabelCustom
+    Friend WithEvents JobBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents JobDataSet As dalreVex.Sync.Model.JobDataSet
+    Friend WithEvents ExportTypeBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents ExportTypeDataSet As dalreVex.Sync.Model.ExportTypeDataSet
+    Friend WithEvents FileNameLabel As LabelCustom
+    Friend WithEvents ExportFileTextBox As TextBoxCustom
+    Friend WithEvents ExportPathButton As ButtonCustom
+    Friend WithEvents SettingsButton As ButtonCustom
+    Friend WithEvents BackUpPreviousFilesCheckBox As CheckBoxCustom
+    Friend WithEvents IncludeTimeInFileNameCheckBox As CheckBoxCustom
+    Friend WithEvents TableNameLabel As LabelCustom
+    Friend WithEvents TableNameTextBox As TextBoxCustom
+    Friend WithEvents MainTabControl As TabControlCustom
+    Friend WithEvents SettingsTabPage As TabPageCustom
+    Friend WithEvents FormatTabPage As TabPageCustom
+    Friend WithEvents IncludeColumnHeadersCheckBox As CheckBoxCustom
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents GeneralOptionsGroupBox As GroupBoxCustom
+    Friend WithEvents ExportGroupBox As GroupBoxCustom
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents GeneralGroupBox As GroupBoxCustom
+    Friend WithEvents FormatTabControl As TabControlCustom
+    Friend WithEvents FieldsTabPage As TabPageCustom
+    Friend WithEvents AttachmentsTabPage As TabPageCustom
+    Friend WithEvents DatabaseIntegratedAuthCheckBox As CheckBoxCustom
+    Friend WithEvents JobDatabaseSettingsButton As ButtonCustom
+    Friend WithEvents DatabaseServerTextBox As TextBoxCustom
+    Friend WithEvents DeletePreviousTableCheckBox As CheckBoxCustom
+End Class

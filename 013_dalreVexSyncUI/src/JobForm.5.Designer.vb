@@ -1,0 +1,54 @@
+Partial Class JobForm
+    Inherits BaseForm
+
+    Friend WithEvents ParametersGroupBox As dalreVex.Sync.UI.GroupBoxCustom
+    Friend WithEvents ExportNullsCheckBox As dalreVex.Sync.UI.CheckBoxCustom
+    Friend WithEvents BlankDateValueLabel As dalreVex.Sync.UI.LabelCustom
+    Friend WithEvents BlankDateValueTextBox As dalreVex.Sync.UI.TextBoxCustom
+    Friend WithEvents TableLayoutPanel7 As dalreVex.Sync.UI.TableLayoutPanelCustom
+    Friend WithEvents AttachmentBasePathLabel As dalreVex.Sync.UI.LabelCustom
+    Friend WithEvents AttachmentBrowseButton As dalreVex.Sync.UI.ButtonCustom
+    Friend WithEvents AttachmentBasePathTextBox As dalreVex.Sync.UI.TextBoxCustom
+    Friend WithEvents ClearDownloadListButton As dalreVex.Sync.UI.ButtonCustom
+    Friend WithEvents TemplatePathLabel As dalreVex.Sync.UI.LabelCustom
+    Friend WithEvents TemplatePathTextBox As dalreVex.Sync.UI.TextBoxCustom
+    Friend WithEvents TemplatePathButton As dalreVex.Sync.UI.ButtonCustom
+    Friend WithEvents GetEditedSubmissionsCheckBox As dalreVex.Sync.UI.CheckBoxCustom
+    Friend WithEvents GetDeletedSubmissionsCheckBox As dalreVex.Sync.UI.CheckBoxCustom
+    Friend WithEvents ArchiveSubmissionsCheckBox As dalreVex.Sync.UI.CheckBoxCustom
+    Friend WithEvents SubmissionsTabPage As dalreVex.Sync.UI.TabPageCustom
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents SubmissionsDataGridView As dalreVex.Sync.UI.DataGridViewCustom
+    Friend WithEvents SubmissionsToolStrip2 As dalreVex.Sync.UI.ToolStripCustomBottom
+    Friend WithEvents SubmissionsToolStrip1 As dalreVex.Sync.UI.ToolStripCustomTop
+    Friend WithEvents ToolStripLabel1 As dalreVex.Sync.UI.ToolStripLabelCustom
+    Friend WithEvents SubmissionListDataSet As dalreVex.Sync.Model.SubmissionListDataSet
+    Friend WithEvents RecBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents SubmissionsResendSelectedToolStripButton As dalreVex.Sync.UI.ToolStripButtonCustom
+    Friend WithEvents SubmissionsDeleteSelectedToolStripButton As dalreVex.Sync.UI.ToolStripButtonCustom
+    Friend WithEvents SubmissionListRefreshToolStripButton As dalreVex.Sync.UI.ToolStripButtonCustom
+    Friend WithEvents SubmissionsDateTimePicker As dalreVex.Sync.UI.DateTimePickerCustom
+    Friend WithEvents SubmissionsProgressBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SubmissionsDownloadSelectedToolStripButton As dalreVex.Sync.UI.ToolStripButtonCustom
+    Friend WithEvents SubmissionsDownloadAllToolStripButton As dalreVex.Sync.UI.ToolStripButtonCustom
+    Friend WithEvents SubmissionsPreviewSelectedToolStripButton As dalreVex.Sync.UI.ToolStripButtonCustom
+    Friend WithEvents SubmissionsAutoRefreshToolStripButton As dalreVex.Sync.UI.ToolStripButtonCustom
+    Friend WithEvents ExportOnceCheckBox As dalreVex.Sync.UI.CheckBoxCustom
+    Friend WithEvents SelectColumn As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents DataPath As System.Windows.Forms.DataGridViewLinkColumn
+    Friend WithEvents ErrorText As System.Windows.Forms.DataGridViewLinkColumn
+    Friend WithEvents ErrorDateDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents IsEdit As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents IsDelete As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents DetailProcessTypeComboBox As dalreVex.Sync.UI.ComboBoxCustom
+    Friend WithEvents DetailProcessTypeLabel As dalreVex.Sync.UI.LabelCustom
+    Friend WithEvents DetailProcessTypeBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents DetailProcessTypeDataSet As dalreVex.Sync.Model.DetailProcessTypeDataSet
+    Friend WithEvents DownloadSelectedToolStripButton As dalreVex.Sync.UI.ToolStripButtonCustom
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ErrorsProgressBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents FieldsContextMenuStrip As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents FieldsDeleteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AttachmentsContextMenuStrip As System.Windows.Forms.ContextMenuStrip
+End Class

@@ -1,0 +1,56 @@
+Partial Class JobForm
+    Inherits dalreVex.Sync.UI.BaseForm
+
+    Friend WithEvents AttachmentsDeleteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UseEncryptionCheckBox As CheckBoxCustom
+    Friend WithEvents TabPage1 As TabPageCustom
+    Friend WithEvents SplitContainer3 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SelectAllToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ClearHistoryToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents FieldsPasteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyRowsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ErrorSelectAllToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents LabelCustom1 As LabelCustom
+    Friend WithEvents JobIDTextBox As TextBoxCustom
+    Friend WithEvents TableLayoutPanelCustom2 As TableLayoutPanelCustom
+    Friend WithEvents TableLayoutPanelCustom1 As TableLayoutPanelCustom
+    Friend WithEvents ConvertGridToTableCheckBox As CheckBoxCustom
+    Friend WithEvents ExpandSingleRepeatsCheckBoxCustom As CheckBoxCustom
+    Friend WithEvents RefreshTemplateButton As ButtonCustom
+    Friend WithEvents ParametersListBox As ListBoxCustom
+    Friend WithEvents Column As DataGridViewTextBoxColumn
+    Friend WithEvents ValueDataGridViewTextBoxColumn As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnName As DataGridViewTextBoxColumn
+    Friend WithEvents Calculated As DataGridViewCheckBoxColumn
+    Friend WithEvents LengthDataGridViewTextBoxColumn As DataGridViewTextBoxColumn
+    Friend WithEvents LeftJustifiedDataGridViewCheckBoxColumn As DataGridViewCheckBoxColumn
+    Friend WithEvents DataType As DataGridViewComboBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn1 As DataGridViewTextBoxColumn
+    Friend WithEvents NotificationGroupBox As GroupBoxCustom
+    Friend WithEvents TableLayoutPanelCustom3 As TableLayoutPanelCustom
+    Friend WithEvents EmailOnlyOnFailureCheckBox As CheckBoxCustom
+    Friend WithEvents EmailAttachFileCheckBox As CheckBoxCustom
+    Friend WithEvents EmailToLabel As LabelCustom
+    Friend WithEvents EmailToTextBox As TextBoxCustom
+    Friend WithEvents EmailTabPage As TabPageCustom
+    Friend WithEvents TableLayoutPanelCustom4 As TableLayoutPanelCustom
+    Friend WithEvents EmailMergeCheckBox As CheckBoxCustom
+    Friend WithEvents EmailMergeAttachCheckBox As CheckBoxCustom
+    Friend WithEvents EmailMergeToLabel As LabelCustom
+    Friend WithEvents EmailMergeToTextBox As TextBoxCustom
+    Friend WithEvents EmailMergeSubjectTextBox As TextBoxCustom
+    Friend WithEvents EmailMergeMessageTextBox As TextBoxCustom
+    Friend WithEvents EmailMergeSubjectLabel As LabelCustom
+    Friend WithEvents EmailMergeMessageLabel As LabelCustom
+    Friend WithEvents EmailSettingsMergeButton As ButtonCustom
+    Friend WithEvents NetworkfleetTabPage As TabPageCustom
+    Friend WithEvents TableLayoutPanelCustom5 As TableLayoutPanelCustom
+    Friend WithEvents NetworkfleetCheckBox As CheckBoxCustom
+    Friend WithEvents NetworkfleetVehicleLabel As LabelCustom
+    Friend WithEvents NetworkfleetVehicleTextBox As TextBoxCustom
+    Friend WithEvents NetworkfleetVehicleAliasLabel As LabelCustom
+    Friend WithEvents NetworkfleetVehicleAliasTextBox As TextBoxCustom
+    Friend WithEvents NetworkfleetGpsTripStartLabel As LabelCustom
+    Friend WithEvents NetworkfleetGpsTripStartTextBox As TextBoxCustom
+End Class

@@ -1,0 +1,69 @@
+Partial Class JobUploadForm
+    Inherits BaseForm
+
+    Friend WithEvents TabControl1 As TabControlCustom
+    Friend WithEvents TabPage1 As TabPageCustom
+    Friend WithEvents TabPage2 As TabPageCustom
+    Friend WithEvents ScheduleGroupBox As GroupBoxCustom
+    Friend WithEvents SundayCheckBox As CheckBoxCustom
+    Friend WithEvents Label8 As LabelCustom
+    Friend WithEvents MondayCheckBox As CheckBoxCustom
+    Friend WithEvents Time2Label As LabelCustom
+    Friend WithEvents TuesdayCheckBox As CheckBoxCustom
+    Friend WithEvents Time1Label As LabelCustom
+    Friend WithEvents WednesdayCheckBox As CheckBoxCustom
+    Friend WithEvents DateTimePicker2 As DateTimePickerCustom
+    Friend WithEvents ThursdayCheckBox As CheckBoxCustom
+    Friend WithEvents DateTimePicker1 As DateTimePickerCustom
+    Friend WithEvents FridayCheckBox As CheckBoxCustom
+    Friend WithEvents IntervalLabel As LabelCustom
+    Friend WithEvents SaturdayCheckBox As CheckBoxCustom
+    Friend WithEvents IntervalComboBox As ComboBoxCustom
+    Friend WithEvents IntervalNumericUpDown As NumericUpDownCustom
+    Friend WithEvents ScheduleCheckBox As CheckBoxCustom
+    Friend WithEvents GeneralGroupBox As GroupBoxCustom
+    Friend WithEvents JobNameTextBox As TextBoxCustom
+    Friend WithEvents SettingsButton As ButtonCustom
+    Friend WithEvents JobNameLabel As LabelCustom
+    Friend WithEvents ExportTypeComboBox As ComboBoxCustom
+    Friend WithEvents ExportTypeLabel As LabelCustom
+    Friend WithEvents SourceGroupBox As GroupBoxCustom
+    Friend WithEvents DatabaseServerTextBox As TextBoxCustom
+    Friend WithEvents JobDatabaseSettingsButton As ButtonCustom
+    Friend WithEvents ExportFileTextBox As TextBoxCustom
+    Friend WithEvents FileNameLabel As LabelCustom
+    Friend WithEvents BrowseButton As ButtonCustom
+    Friend WithEvents TableNameLabel As LabelCustom
+    Friend WithEvents TableNameTextBox As TextBoxCustom
+    Friend WithEvents ExportPathLabel As LabelCustom
+    Friend WithEvents ExportPathTextBox As TextBoxCustom
+    Friend WithEvents DatabaseIntegratedAuthCheckBox As CheckBoxCustom
+    Friend WithEvents JobDataSet As Model.JobDataSet
+    Friend WithEvents ExportTypeDataSet As Model.ExportTypeDataSet
+    Friend WithEvents ScheduleTypeDataSet As Model.ScheduleTypeDataSet
+    Friend WithEvents JobBindingSource As BindingSource
+    Friend WithEvents ExportTypeBindingSource As BindingSource
+    Friend WithEvents ScheduleTypeBindingSource As BindingSource
+    Friend WithEvents ToolTip1 As ToolTip
+
+
+    Friend WithEvents GeneralOptionsGroupBox As GroupBoxCustom
+    Friend WithEvents SQLStatementTextBox As TextBoxCustom
+    Friend WithEvents SQLStatementLabel As LabelCustom
+    Friend WithEvents TargetGroupBox As GroupBoxCustom
+    Friend WithEvents UploadTargetLabel As LabelCustom
+    Friend WithEvents UploadTargetTextBox As TextBoxCustom
+    Friend WithEvents UploadTargetSourceLabel As LabelCustom
+    Friend WithEvents UploadTargetSourceTextBox As TextBoxCustom
+    Friend WithEvents SnapshotCheckBox As CheckBoxCustom
+    Friend WithEvents SnapshotDateTextBox As TextBoxCustom
+    Friend WithEvents SnapshotTableButton As ButtonCustom
+    Friend WithEvents ColumnHeadersCheckBox As CheckBoxCustom
+    Friend WithEvents CommandLineButton As ButtonCustom
+    Friend WithEvents DescriptionTextBox As TextBoxCustom
+    Friend WithEvents DatabasePortTextBox As TextBoxCustom
+    Friend WithEvents DatabasePortLabel As LabelCustom
+    Friend WithEvents ToolStrip1 As ToolStripCustomNoBorder
+    Friend WithEvents OKToolStripButton As ToolStripButtonCustom
+    Friend WithEvents CancelToolStripButton As ToolStripButtonCustom
+End Class

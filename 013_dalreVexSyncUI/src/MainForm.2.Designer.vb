@@ -1,0 +1,49 @@
+Partial Class MainForm
+    Inherits dalreVex.Sync.UI.BaseForm
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents ExitToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents HelpToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents AboutToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents ToolsToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents JobDataGridView As DataGridViewCustom
+    Friend WithEvents JobListBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents ViewLogToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents LogDataGridView As DataGridViewCustom
+    Friend WithEvents LogBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents LogDataSet As dalreVex.Sync.Model.LogDataSet
+    Friend WithEvents NewJobToolStripMenuItem1 As ToolStripMenuItemCustom
+    Friend WithEvents DebugToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents RunScheduledJobsToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
+    Friend WithEvents ConfigurationDataToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents NewUploadJobToolStripMenuItem1 As ToolStripMenuItemCustom
+    Friend WithEvents ImportJobToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents JobListDataSet1 As dalreVex.Sync.Model.JobListDataSet
+    Friend WithEvents NewDispatchJobToolStripMenuItem1 As ToolStripMenuItemCustom
+    Friend WithEvents ToolStrip1 As ToolStripCustomNoBorder
+    Friend WithEvents RunToolStripButton As ToolStripButtonCustom
+    Friend WithEvents CopyToolStripButton As ToolStripButtonCustom
+    Friend WithEvents DeleteToolStripButton As ToolStripButtonCustom
+    Friend WithEvents EditToolStripButton As ToolStripButtonCustom
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NewJobToolStripButton As ToolStripButtonCustom
+    Friend WithEvents NewUploadJobToolStripButton As ToolStripButtonCustom
+    Friend WithEvents NewDispatchJobToolStripButton As ToolStripButtonCustom
+    Friend WithEvents ExportToolStripButton As ToolStripButtonCustom
+    Friend WithEvents TimeToolStripTextBox As ToolStripTextBoxCustom
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents OpenToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents ExitToolStripMenuItem1 As ToolStripMenuItemCustom
+    Friend WithEvents RunScheduledJobsToolStripMenuItem1 As ToolStripMenuItemCustom
+    Friend WithEvents OnlineManualToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RunScheduledToolStripButton As ToolStripButtonCustom
+    Friend WithEvents LanguageToolStripMenuItem1 As ToolStripMenuItemCustom
+    Friend WithEvents EnglishToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents EspañolToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents CheckForUpdatesToolStripMenuItem As ToolStripMenuItemCustom
+    Friend WithEvents LogDateDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class

@@ -1,0 +1,18 @@
+Public Class TabPageCustom
+  Inherits TabPage
+
+    Public Sub New()
+        Me.BackColor = Color.White
+    End Sub
+
+  Protected Overrides Sub Dispose(disposing As Boolean)
+    ' Any exception from clearing Font is ignored, so base disposal always runs.
+    Try
+      Me.Font = Nothing
+    Catch ex As Exception
+
+    End Try
+
+    MyBase.Dispose(disposing)
+  End Sub
+End Class
