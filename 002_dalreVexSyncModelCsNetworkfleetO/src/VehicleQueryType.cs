@@ -8,6 +8,8 @@ namespace dalreVex.Sync.ModelCs.NetworkfleetObjects
         VehicleAlias,
         VehicleSerialNumber,
         VehicleLabel,
-        VehicleAll
+        AllVehicles,
+        Id = VehicleAlias,
+        Query = AllVehicles
     }
 }

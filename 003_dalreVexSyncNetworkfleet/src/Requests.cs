@@ -22,16 +22,16 @@ namespace dalreVex.Sync.Networkfleet
             var urlParam = "";
             switch(QueryType)
             {
-                case VehicleQueryType.withAlias:
+                case VehicleQueryType.VehicleAlias:
                     urlParam = String.Format("vehicles?with-alias-{0}={1}&", AliasField, dalreVexVehicleId);
                     break;
-                case VehicleQueryType.withLabel:
+                case VehicleQueryType.VehicleLabel:
                     // Label lookups decode the id before placing it in the query. The decoded
                     // value is also what gets stored on the returned vehicle.
                     dalreVexVehicleId = HttpUtility.UrlDecode(dalreVexVehicleId);
                     urlParam = String.Format("vehicles?with-label={0}&", dalreVexVehicleId);
                     break;
-                case VehicleQueryType.all:
+                case VehicleQueryType.VehicleSerialNumber:
                     urlParam = "vehicles?";
                     break;
             }
@@ -41,8 +41,8 @@ namespace dalreVex.Sync.Networkfleet
             Vehicle vehicle = null;
             switch (QueryType)
             {
-                case VehicleQueryType.withAlias:
-                case VehicleQueryType.withLabel:
+                case VehicleQueryType.VehicleAlias:
+                case VehicleQueryType.VehicleLabel:
                     // Alias and label lookups return a vehicle only when the response has exactly
                     // one page holding exactly one vehicle. Any other count is logged and null is
                     // returned.
@@ -63,7 +63,7 @@ namespace dalreVex.Sync.Networkfleet
                         LogHelper.Log("Expected 1 PagedVehicleResult. Received " + results.Count.ToString(), title, JobID, TraceEventType.Information);
                     }
                     break;
-                case VehicleQueryType.all:
+                case VehicleQueryType.VehicleSerialNumber:
                     {
                         Boolean found = false;
                         // Without a filter, every vehicle is fetched and the first one whose
