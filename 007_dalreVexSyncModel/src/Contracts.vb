@@ -17,7 +17,7 @@ Public Class CheckResult
     ''' The input must split into exactly 9 "|" fields. Any other count leaves every field at its
     ''' default: Valid False, strings and Accounts Nothing.
     ''' </summary>
-    Public Sub New(ByVal st As String, ByVal Accounts As AccountsDataSet)
+    Public Sub New(Optional ByVal st As String = "", Optional ByVal Accounts As AccountsDataSet = Nothing)
         Dim tt() As String = st.Split("|"c)
         If tt.Count = 9 Then
             _Name = tt(0)
@@ -325,6 +325,16 @@ Public Class Contract
         End Get
     End Property
 
+End Class
+
+<DataContract()>
+Public Class SendMAPIEmailContract
+    <DataMember> Public Title As String
+    <DataMember> Public Message As String
+    Public Sub New(Title As String, Message As String)
+        Me.Title = Title
+        Me.Message = Message
+    End Sub
 End Class
 
 <DataContract()>

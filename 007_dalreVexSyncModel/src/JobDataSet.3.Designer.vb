@@ -97,7 +97,7 @@ Partial Public Class JobDataSet
             Return type
         End Function
         
-        Private Sub JobDataTable_TableNewRow(ByVal sender As Object, ByVal e As Global.System.Data.DataTableNewRowEventArgs)
+        Private Sub JobDataTable_TableNewRow(ByVal sender As Object, ByVal e As Global.System.Data.DataTableNewRowEventArgs) Handles Me.TableNewRow
             e.Row("JobID") = System.Guid.NewGuid
         End Sub
     End Class

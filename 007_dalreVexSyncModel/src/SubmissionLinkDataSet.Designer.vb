@@ -1,0 +1,390 @@
+<Global.System.Serializable(),  _
+ Global.System.ComponentModel.DesignerCategoryAttribute("code"),  _
+ Global.System.ComponentModel.ToolboxItem(true),  _
+ Global.System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedDataSetSchema"),  _
+ Global.System.Xml.Serialization.XmlRootAttribute("SubmissionLinkDataSet"),  _
+ Global.System.ComponentModel.Design.HelpKeywordAttribute("vs.data.DataSet")>  _
+Partial Public Class SubmissionLinkDataSet
+    Inherits Global.System.Data.DataSet
+    
+    Private tableLink As LinkDataTable
+
+    Public Sub New()
+        MyBase.New
+        Me.BeginInit
+        Me.InitClass
+        Dim schemaChangedHandler As Global.System.ComponentModel.CollectionChangeEventHandler = AddressOf Me.SchemaChanged
+        AddHandler MyBase.Tables.CollectionChanged, schemaChangedHandler
+        AddHandler MyBase.Relations.CollectionChanged, schemaChangedHandler
+        Me.EndInit
+    End Sub
+
+    Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
+        MyBase.New(info, context, false)
+        If (Me.IsBinarySerialized(info, context) = true) Then
+            Me.InitVars(false)
+            Dim schemaChangedHandler1 As Global.System.ComponentModel.CollectionChangeEventHandler = AddressOf Me.SchemaChanged
+            AddHandler Me.Tables.CollectionChanged, schemaChangedHandler1
+            AddHandler Me.Relations.CollectionChanged, schemaChangedHandler1
+            Return
+        End If
+        Dim strSchema As String = CType(info.GetValue("XmlSchema", GetType(String)),String)
+        If (Me.DetermineSchemaSerializationMode(info, context) = Global.System.Data.SchemaSerializationMode.IncludeSchema) Then
+            Dim ds As Global.System.Data.DataSet = New Global.System.Data.DataSet()
+            ds.ReadXmlSchema(New Global.System.Xml.XmlTextReader(New Global.System.IO.StringReader(strSchema)))
+            If (Not (ds.Tables("Link")) Is Nothing) Then
+                MyBase.Tables.Add(New LinkDataTable(ds.Tables("Link")))
+            End If
+            Me.DataSetName = ds.DataSetName
+            Me.Prefix = ds.Prefix
+            Me.Namespace = ds.Namespace
+            Me.Locale = ds.Locale
+            Me.CaseSensitive = ds.CaseSensitive
+            Me.EnforceConstraints = ds.EnforceConstraints
+            Me.Merge(ds, false, Global.System.Data.MissingSchemaAction.Add)
+            Me.InitVars
+        Else
+            Me.ReadXmlSchema(New Global.System.Xml.XmlTextReader(New Global.System.IO.StringReader(strSchema)))
+        End If
+        Me.GetSerializationData(info, context)
+        Dim schemaChangedHandler As Global.System.ComponentModel.CollectionChangeEventHandler = AddressOf Me.SchemaChanged
+        AddHandler MyBase.Tables.CollectionChanged, schemaChangedHandler
+        AddHandler Me.Relations.CollectionChanged, schemaChangedHandler
+    End Sub
+
+    <Global.System.ComponentModel.Browsable(false),  _
+     Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>  _
+    Public ReadOnly Property Link() As LinkDataTable
+        Get
+            Return Me.tableLink
+        End Get
+    End Property
+
+    Protected Overrides Sub InitializeDerivedDataSet()
+        Me.BeginInit
+        Me.InitClass
+        Me.EndInit
+    End Sub
+
+    Public Overrides Function Clone() As Global.System.Data.DataSet
+        Dim cln As SubmissionLinkDataSet = CType(MyBase.Clone,SubmissionLinkDataSet)
+        cln.InitVars
+        cln.SchemaSerializationMode = Me.SchemaSerializationMode
+        Return cln
+    End Function
+
+    Protected Overrides Function ShouldSerializeTables() As Boolean
+        Return false
+    End Function
+
+    Protected Overrides Function ShouldSerializeRelations() As Boolean
+        Return false
+    End Function
+
+    Protected Overrides Sub ReadXmlSerializable(ByVal reader As Global.System.Xml.XmlReader)
+        If (Me.DetermineSchemaSerializationMode(reader) = Global.System.Data.SchemaSerializationMode.IncludeSchema) Then
+            Me.Reset
+            Dim ds As Global.System.Data.DataSet = New Global.System.Data.DataSet()
+            ds.ReadXml(reader)
+            If (Not (ds.Tables("Link")) Is Nothing) Then
+                MyBase.Tables.Add(New LinkDataTable(ds.Tables("Link")))
+            End If
+            Me.DataSetName = ds.DataSetName
+            Me.Prefix = ds.Prefix
+            Me.Namespace = ds.Namespace
+            Me.Locale = ds.Locale
+            Me.CaseSensitive = ds.CaseSensitive
+            Me.EnforceConstraints = ds.EnforceConstraints
+            Me.Merge(ds, false, Global.System.Data.MissingSchemaAction.Add)
+            Me.InitVars
+        Else
+            Me.ReadXml(reader)
+            Me.InitVars
+        End If
+    End Sub
+
+    Protected Overrides Function GetSchemaSerializable() As Global.System.Xml.Schema.XmlSchema
+        Dim stream As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream()
+        Me.WriteXmlSchema(New Global.System.Xml.XmlTextWriter(stream, Nothing))
+        stream.Position = 0
+        Return Global.System.Xml.Schema.XmlSchema.Read(New Global.System.Xml.XmlTextReader(stream), Nothing)
+    End Function
+
+    Friend Overloads Sub InitVars()
+        Me.InitVars(true)
+    End Sub
+
+    Friend Overloads Sub InitVars(ByVal initTable As Boolean)
+        Me.tableLink = CType(MyBase.Tables("Link"),LinkDataTable)
+        If (initTable = true) Then
+            If (Not (Me.tableLink) Is Nothing) Then
+                Me.tableLink.InitVars
+            End If
+        End If
+    End Sub
+
+    Private Sub InitClass()
+        Me.DataSetName = "SubmissionLinkDataSet"
+        Me.Prefix = ""
+        Me.Namespace = "http://tempuri.org/SubmissionLinkDataSet.xsd"
+        Me.EnforceConstraints = true
+        Me.SchemaSerializationMode = Global.System.Data.SchemaSerializationMode.IncludeSchema
+        Me.tableLink = New LinkDataTable()
+        MyBase.Tables.Add(Me.tableLink)
+    End Sub
+
+    Private Function ShouldSerializeLink() As Boolean
+        Return false
+    End Function
+
+    Private Sub SchemaChanged(ByVal sender As Object, ByVal e As Global.System.ComponentModel.CollectionChangeEventArgs)
+        If (e.Action = Global.System.ComponentModel.CollectionChangeAction.Remove) Then
+            Me.InitVars
+        End If
+    End Sub
+
+    Public Shared Function GetTypedDataSetSchema(ByVal xs As Global.System.Xml.Schema.XmlSchemaSet) As Global.System.Xml.Schema.XmlSchemaComplexType
+        Dim ds As SubmissionLinkDataSet = New SubmissionLinkDataSet()
+        Dim type As Global.System.Xml.Schema.XmlSchemaComplexType = New Global.System.Xml.Schema.XmlSchemaComplexType()
+        Dim sequence As Global.System.Xml.Schema.XmlSchemaSequence = New Global.System.Xml.Schema.XmlSchemaSequence()
+        Dim any As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny()
+        any.Namespace = ds.Namespace
+        sequence.Items.Add(any)
+        type.Particle = sequence
+        Dim dsSchema As Global.System.Xml.Schema.XmlSchema = ds.GetSchemaSerializable
+        If xs.Contains(dsSchema.TargetNamespace) Then
+            Dim s1 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream()
+            Dim s2 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream()
+            Try 
+                Dim schema As Global.System.Xml.Schema.XmlSchema = Nothing
+                dsSchema.Write(s1)
+                Dim schemas As Global.System.Collections.IEnumerator = xs.Schemas(dsSchema.TargetNamespace).GetEnumerator
+                Do While schemas.MoveNext
+                    schema = CType(schemas.Current,Global.System.Xml.Schema.XmlSchema)
+                    s2.SetLength(0)
+                    schema.Write(s2)
+                    If (s1.Length = s2.Length) Then
+                        s1.Position = 0
+                        s2.Position = 0
+                        Do While ((s1.Position <> s1.Length)  _
+                                    AndAlso (s1.ReadByte = s2.ReadByte))
+                        Loop
+                        If (s1.Position = s1.Length) Then
+                            Return type
+                        End If
+                    End If
+                Loop
+            Finally
+                If (Not (s1) Is Nothing) Then
+                    s1.Close
+                End If
+                If (Not (s2) Is Nothing) Then
+                    s2.Close
+                End If
+            End Try
+        End If
+        xs.Add(dsSchema)
+        Return type
+    End Function
+
+    Partial Public Class LinkDataTable
+        Inherits Global.System.Data.TypedTableBase(Of LinkRow)
+        
+        Private columnJobID As Global.System.Data.DataColumn
+
+        Private columnGp As Global.System.Data.DataColumn
+
+        Private columnIx As Global.System.Data.DataColumn
+
+        Private columnId As Global.System.Data.DataColumn
+
+        Public Sub New()
+            MyBase.New
+            Me.TableName = "Link"
+            Me.BeginInit
+            Me.InitClass
+            Me.EndInit
+        End Sub
+
+        Friend Sub New(ByVal table As Global.System.Data.DataTable)
+            MyBase.New
+            Me.TableName = table.TableName
+            If (table.CaseSensitive <> table.DataSet.CaseSensitive) Then
+                Me.CaseSensitive = table.CaseSensitive
+            End If
+            If (table.Locale.ToString <> table.DataSet.Locale.ToString) Then
+                Me.Locale = table.Locale
+            End If
+            If (table.Namespace <> table.DataSet.Namespace) Then
+                Me.Namespace = table.Namespace
+            End If
+            Me.Prefix = table.Prefix
+            Me.MinimumCapacity = table.MinimumCapacity
+        End Sub
+
+        Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
+            MyBase.New(info, context)
+            Me.InitVars
+        End Sub
+
+        Public ReadOnly Property JobIDColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnJobID
+            End Get
+        End Property
+
+        Public ReadOnly Property GpColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnGp
+            End Get
+        End Property
+
+        Public ReadOnly Property IxColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnIx
+            End Get
+        End Property
+
+        Public ReadOnly Property IdColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnId
+            End Get
+        End Property
+
+        <Global.System.ComponentModel.Browsable(false)>  _
+        Public ReadOnly Property Count() As Integer
+            Get
+                Return Me.Rows.Count
+            End Get
+        End Property
+
+        Public Default ReadOnly Property Item(ByVal index As Integer) As LinkRow
+            Get
+                Return CType(Me.Rows(index),LinkRow)
+            End Get
+        End Property
+
+        Public Overloads Sub AddLinkRow(ByVal row As LinkRow)
+            Me.Rows.Add(row)
+        End Sub
+
+        Public Overloads Function AddLinkRow(ByVal JobID As Global.System.Guid, ByVal Gp As String, ByVal Ix As Integer, ByVal Id As String) As LinkRow
+            Dim rowLinkRow As LinkRow = CType(Me.NewRow,LinkRow)
+            Dim columnValuesArray() As Object = New Object() {JobID, Gp, Ix, Id}
+            rowLinkRow.ItemArray = columnValuesArray
+            Me.Rows.Add(rowLinkRow)
+            Return rowLinkRow
+        End Function
+
+        Public Function FindByJobIDGpIx(ByVal JobID As Global.System.Guid, ByVal Gp As String, ByVal Ix As Integer) As LinkRow
+            Return CType(Me.Rows.Find(New Object() {JobID, Gp, Ix}),LinkRow)
+        End Function
+
+        Public Overrides Function Clone() As Global.System.Data.DataTable
+            Dim cln As LinkDataTable = CType(MyBase.Clone,LinkDataTable)
+            cln.InitVars
+            Return cln
+        End Function
+
+        Protected Overrides Function CreateInstance() As Global.System.Data.DataTable
+            Return New LinkDataTable()
+        End Function
+
+        Friend Sub InitVars()
+            Me.columnJobID = MyBase.Columns("JobID")
+            Me.columnGp = MyBase.Columns("Gp")
+            Me.columnIx = MyBase.Columns("Ix")
+            Me.columnId = MyBase.Columns("Id")
+        End Sub
+
+        Private Sub InitClass()
+            Me.columnJobID = New Global.System.Data.DataColumn("JobID", GetType(Global.System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnJobID)
+            Me.columnGp = New Global.System.Data.DataColumn("Gp", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnGp)
+            Me.columnIx = New Global.System.Data.DataColumn("Ix", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIx)
+            Me.columnId = New Global.System.Data.DataColumn("Id", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnId)
+            Me.Constraints.Add(New Global.System.Data.UniqueConstraint("LinkKey1", New Global.System.Data.DataColumn() {Me.columnJobID, Me.columnGp, Me.columnIx}, true))
+            Me.columnJobID.AllowDBNull = false
+            Me.columnGp.AllowDBNull = false
+            Me.columnIx.AllowDBNull = false
+        End Sub
+
+        Public Function NewLinkRow() As LinkRow
+            Return CType(Me.NewRow,LinkRow)
+        End Function
+
+        Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
+            Return New LinkRow(builder)
+        End Function
+
+        Protected Overrides Function GetRowType() As Global.System.Type
+            Return GetType(LinkRow)
+        End Function
+
+        Public Sub RemoveLinkRow(ByVal row As LinkRow)
+            Me.Rows.Remove(row)
+        End Sub
+    End Class
+
+    Partial Public Class LinkRow
+        Inherits Global.System.Data.DataRow
+        
+        Private tableLink As LinkDataTable
+
+        Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
+            MyBase.New(rb)
+            Me.tableLink = CType(Me.Table,LinkDataTable)
+        End Sub
+
+        Public Property JobID() As Global.System.Guid
+            Get
+                Return CType(Me(Me.tableLink.JobIDColumn),Global.System.Guid)
+            End Get
+            Set
+                Me(Me.tableLink.JobIDColumn) = value
+            End Set
+        End Property
+
+        Public Property Gp() As String
+            Get
+                Return CType(Me(Me.tableLink.GpColumn),String)
+            End Get
+            Set
+                Me(Me.tableLink.GpColumn) = value
+            End Set
+        End Property
+
+        Public Property Ix() As Integer
+            Get
+                Return CType(Me(Me.tableLink.IxColumn),Integer)
+            End Get
+            Set
+                Me(Me.tableLink.IxColumn) = value
+            End Set
+        End Property
+
+        Public Property Id() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableLink.IdColumn),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'Id' in table 'Link' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableLink.IdColumn) = value
+            End Set
+        End Property
+
+        Public Function IsIdNull() As Boolean
+            Return Me.IsNull(Me.tableLink.IdColumn)
+        End Function
+
+        Public Sub SetIdNull()
+            Me(Me.tableLink.IdColumn) = Global.System.Convert.DBNull
+        End Sub
+    End Class
+End Class
