@@ -126,7 +126,7 @@ Public Class JobMessage
             _Exception = Value
         End Set
     End Property
-    Public ReadOnly Property Command As CommandType
+    Public ReadOnly Property Command As SharedConstants.CommandType
         Get
             Return _Command
         End Get

@@ -7,8 +7,8 @@ Public Class JobNameMessage
     Private _Command As Integer
     Public Sub New(ByVal Command As CommandType, ByVal JobName As String)
         _JobName = JobName
-        ' Command is held as an Integer and converted back to CommandType on read. Run (0) is the
-        ' only value defined.
+        ' Command is held as an Integer and converted back to CommandType on read. GetJob and
+        ' RunJob are other names for Run (0).
         _Command = Command
         _Type = CStr(5)
     End Sub
@@ -28,6 +28,8 @@ Public Class JobNameMessage
 #Region "Enum"
     Enum CommandType
         Run = 0
+        GetJob = 0
+        RunJob = 0
     End Enum
 #End Region
 End Class

@@ -239,7 +239,7 @@ Public Class JobResult
 		Get
 			Dim Result As String = _Message & " "
 			Select Case _JobType
-				Case SharedConstants.JobType.Dispatch
+				Case SharedConstants.JobType.Upload
 					If _GeneralErrorCount > 0 Then Result &= String.Format(My.Resources.GeneralErrors, _GeneralErrorCount, _GeneralError) & " "
 					If _RecordExportCount > 0 Then Result &= String.Format(My.Resources.RecordsUploaded, _RecordExportCount) & " "
 					If _RecordExportErrorCount > 0 Then Result &= _RecordExportErrorCount.ToString() & " " & My.Resources.RecordsFailed & " "

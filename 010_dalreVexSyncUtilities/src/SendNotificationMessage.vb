@@ -157,7 +157,7 @@ Public Class SendNotificationMessage
     ''' Assigns through the public properties, so any logic later added to a setter also runs at
     ''' construction.
     ''' </summary>
-    Public Sub New(ByVal JobID As Guid, ByVal Server As String, ByVal Port As String, ByVal Username As String, ByVal Password As String, ByVal Sender As String, ByVal Recipient As String, ByVal Title As String, ByVal Message As String, SSL As Boolean, AttachFiles As Boolean, AttachSubmissionFiles As Boolean, Result As JobResult, ShowMessageBox As Boolean, Provider As NotificationProvider)
+    Public Sub New(ByVal JobID As Guid, ByVal Server As String, ByVal Port As String, ByVal Username As String, ByVal Password As String, ByVal Sender As String, ByVal Recipient As String, ByVal Title As String, ByVal Message As String, SSL As Boolean, AttachFiles As Boolean, AttachSubmissionFiles As Boolean, Result As JobResult, Optional ShowMessageBox As Boolean = False, Optional Provider As NotificationProvider = NotificationProvider.Email)
         ' Type code 11, distinct from the other message classes here.
         _Type = CStr(11)
         Me.JobID = JobID

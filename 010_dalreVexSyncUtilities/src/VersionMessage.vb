@@ -7,6 +7,8 @@ Public Class VersionMessage
     Private _Link As String
     Public Sub New(ByVal Message As String, ByVal Link As String)
         _Message = Message
+        ' The service forwards a version notice only when Content is not empty.
+        _Content = Message
         ' The link is stored as given and is not checked as a URI.
         _Link = Link
         ' Type code 8, distinct from the other message classes here.
