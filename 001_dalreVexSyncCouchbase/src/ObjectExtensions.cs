@@ -3,6 +3,7 @@ using System.Collections;
 using System.Collections.Generic;
 using System.Linq;
 using System.Reflection;
+using Newtonsoft.Json.Linq;
 
 namespace dalreVex.Sync.Couchbase
 {
@@ -38,6 +39,21 @@ namespace dalreVex.Sync.Couchbase
                 fieldInfo => fieldInfo.Name,
                 fieldInfo => fieldInfo.GetValue(source)
             );
+        }
+
+        /// <summary>
+        /// A stored sub-document as a dictionary, whether the store hands it out as a JObject or as a
+        /// dictionary; anything else gives an empty one.
+        /// </summary>
+        public static Dictionary<string, object> GetDictionaryFromJObjectOrDictionary(this object source)
+        {
+            if (source is JObject jObject)
+                return jObject.ToObject<Dictionary<string, object>>();
+            if (source is IDictionary<string, object> dictionary)
+                return new Dictionary<string, object>(dictionary);
+            if (source is IDictionary plain)
+                return plain.Keys.Cast<object>().ToDictionary(k => k.ToString(), k => plain[k]);
+            return new Dictionary<string, object>();
         }
 
         /// <summary>

@@ -15,8 +15,8 @@ namespace dalreVex.Sync.Networkfleet
     /// </summary>
     public class NetworkfleetConnection : IDisposable
     {
-        const string authBaseUrl = "https://auth.networkfleet.com/";
-        const string baseUrl = "https://api.networkfleet.com/";
+        static string authBaseUrl => Properties.Settings.Default.AuthBaseUrl;
+        static string baseUrl => Properties.Settings.Default.BaseUrl;
         const string authContentType = "application/json";
         const string contentType = "application/vnd.networkfleet.api-v1+json";
         const string title = "Networkfleet";

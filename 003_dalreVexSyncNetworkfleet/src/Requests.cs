@@ -12,7 +12,7 @@ namespace dalreVex.Sync.Networkfleet
 {
     public static class Requests
     {
-        private const string baseUrl = "https://api.networkfleet.com/";
+        private static string baseUrl => Properties.Settings.Default.BaseUrl;
         private const string contentType = "application/vnd.networkfleet.api-v1+json";
         private const string dateFormat = "yyyy-MM-ddTHH:mm:ssZ";
         private const string title = "Networkfleet";

@@ -18,7 +18,7 @@ namespace dalreVex.Sync.NetworkFleetSync
                 bool dieNow = false;
                 string LogToken = "NetworkFleetSync";
                 string NFSyncFile = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData);
-                NFSyncFile += "\\dalreVex\\Sync And Save\\NetworkfleetSync.xml";
+                NFSyncFile = Path.Combine(NFSyncFile, "dalreVex", "Sync And Save", "NetworkfleetSync.xml");
 
                 // Init services
                 NetworkFleetSync NFSync = new NetworkFleetSync();
@@ -38,6 +38,7 @@ namespace dalreVex.Sync.NetworkFleetSync
                     NFSync.Job.AddJobRow(Guid.NewGuid(), DateTime.UtcNow, DateTime.MaxValue.ToUniversalTime(), "user", "pwd", " Data Source=myServer; Initial Catalog=myDb; Integrated Security=SSPI;", "MyTable", false);
                     // A missing settings file is seeded with one default job row and the run
                     // stops, so the values can be edited before any connection is tried.
+                    Directory.CreateDirectory(Path.GetDirectoryName(NFSyncFile));
                     NFSync.WriteXml(NFSyncFile);
                     Console.WriteLine("New file created at " + NFSyncFile + " Please adjust the parameters and run again.");
                     Console.ReadLine();

@@ -95,8 +95,8 @@ namespace dalreVex.Sync.QBO
                         var tmp = detail.SetQtyUnitpriceReturnAmount((string)itemArray[34], (string)itemArray[33], (string)itemArray[35], ref logData);
                         line.SetAmount(tmp, ref logData);
 
-                        detail.SetTaxCodeRef((string)itemArray[32],ref logData);
-                        detail.SetBillableStatus((string)itemArray[32],ref logData);
+                        detail.SetTaxCodeRef((string)itemArray[36],ref logData);
+                        detail.SetBillableStatus((string)itemArray[37],ref logData);
 
                         line.AnyIntuitObject = detail;
                         lines[line_count] = line;
@@ -118,7 +118,7 @@ namespace dalreVex.Sync.QBO
                         detail.SetTaxCodeRef((string)itemArray[26],ref logData);
 
                         line1.SetAmount((string)itemArray[27],ref logData);
-                        detail.SetBillableStatus((string)itemArray[27],ref logData);
+                        detail.SetBillableStatus((string)itemArray[28],ref logData);
 
                         line1.AnyIntuitObject = detail;
                         lines[line_count] = line1;

@@ -117,8 +117,8 @@ namespace dalreVex.Sync.QBO
             {
                 switch(val.ToUpper())
                 {
-                    case "OPEN"   : t.POStatus = PurchaseOrderStatusEnum.Open;   return;
-                    case "CLOSED" : t.POStatus = PurchaseOrderStatusEnum.Closed; return;
+                    case "OPEN"   : t.POStatus = PurchaseOrderStatusEnum.Open;   t.POStatusSpecified = true; return;
+                    case "CLOSED" : t.POStatus = PurchaseOrderStatusEnum.Closed; t.POStatusSpecified = true; return;
                 }
                 logData.Add(string.Format(Properties.Resources.ErrorPOStatus, val));
             }

@@ -23,7 +23,9 @@ namespace dalreVex.Sync.Fleetmatics
             debug = Debug;
             // Credentials are set before any call, because WCF will not accept credential changes
             // once the channel has opened.
-            client = new VehicleServiceClient();
+            // The address comes from the VehicleServiceUrl setting; https carries the user name in the message.
+            var address = Properties.Settings.Default.VehicleServiceUrl;
+            client = new VehicleServiceClient(new System.ServiceModel.BasicHttpBinding(address.StartsWith("https") ? System.ServiceModel.BasicHttpSecurityMode.TransportWithMessageCredential : System.ServiceModel.BasicHttpSecurityMode.None), new System.ServiceModel.EndpointAddress(address));
             client.ClientCredentials.UserName.UserName = UserName;
             client.ClientCredentials.UserName.Password = Password;
         }
