@@ -5,19 +5,28 @@ Imports dalreVex.Sync.Shared
 
 Public Class LogHelper
 
-    Public Shared Sub Log(ByVal ex As Exception, ByVal Title As String, ByVal JobID As Guid)
+    Public Shared Sub Log(ByVal ex As Exception, ByVal Title As String, Optional ByVal JobID As Guid = Nothing)
         Utilities.Log.Instance.Log(ex, Title, JobID)
     End Sub
-    Public Shared Sub Log(ByVal Message As String, ByVal Title As String, ByVal JobID As Guid, Optional ByVal Severity As System.Diagnostics.TraceEventType = TraceEventType.Information)
+    Public Shared Sub Log(ByVal Message As String, ByVal Title As String, Optional ByVal JobID As Guid = Nothing, Optional ByVal Severity As System.Diagnostics.TraceEventType = TraceEventType.Information)
         Utilities.Log.Instance.Log(Message, Title, JobID, Severity, False)
     End Sub
+    ''' <summary>
+    ''' A job's result line: always written, whatever the debug setting.
+    ''' </summary>
+    Public Shared Sub LogMajor(ByVal Message As String, ByVal Title As String, ByVal JobID As Guid)
+        Utilities.Log.Instance.Log(Message, Title, JobID, TraceEventType.Information, True)
+    End Sub
+    Public Shared Function GetLog(Optional ByVal JobID As Guid = Nothing) As LogDataSet
+        Return Utilities.Log.Instance.ParseLog(False, JobID, Vars.Inst.Vals.ParseLogFiles)
+    End Function
 
     ''' <summary>
     ''' Returns the number of files uploaded. This is zero when the log folder is missing or empty,
     ''' or when jobs end before the first upload.
     ''' </summary>
-    Public Shared Function UploadLogs(ByVal MsgSender As JobMessageSender) As Integer
-        Dim LogPath As String = My.Application.Log.DefaultFileLogWriter.FullLogFileName
+    Public Shared Function UploadLogs(ByVal MsgSender As MessageSender) As Integer
+        Dim LogPath As String = Utilities.Log.Instance.FullLogFileName
         Dim logFolder As String = My.Computer.FileSystem.GetParentPath(LogPath)
 
         Dim destFolder As String = ""

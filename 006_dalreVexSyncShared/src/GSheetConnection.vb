@@ -1,0 +1,2 @@
+Public Class GSheetConnection
+End Class

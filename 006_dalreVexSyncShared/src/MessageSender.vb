@@ -1,0 +1,2 @@
+Public MustInherit Class MessageSender
+End Class

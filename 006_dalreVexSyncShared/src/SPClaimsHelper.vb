@@ -1,0 +1,2 @@
+Public Class SPClaimsHelper
+End Class

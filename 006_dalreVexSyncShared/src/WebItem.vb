@@ -1,0 +1,4 @@
+Public Class WebItem
+End Class
+Public Class WebFolder
+End Class

@@ -1,0 +1,2 @@
+Public Class Wss
+End Class
