@@ -563,6 +563,14 @@ Public Class ConnectionLocal
         Return QBOInterface
     End Function
 
+    ''' <summary>
+    ''' Asks FileSystemHelper.OAuthHandler to authorise QuickBooks Online when no token is stored, or always when Force.
+    ''' </summary>
+    Public Shared Function QBOAuth(ByVal Force As Boolean) As Boolean
+        If Not Force AndAlso Vars.Inst.Vals.QBOToken <> "" Then Return True
+        Return FileSystemHelper.RequestOAuth(SharedConstants.OAuthType.QBO)
+    End Function
+
     Public Shared Function GetGreatPlainsInterface() As IGreatPlains
         Dim GreatPlainsInterface As IGreatPlains
         Dim GreatPlainsAssembly As Assembly
@@ -604,7 +612,7 @@ Public Class ConnectionLocal
         Return GetSharepointConnection(Url, Username, Password, AuthorizationType, Job.JobID)
     End Function
 
-    Public Shared Function GetSharepointConnection(ByVal url As String, ByVal username As String, ByVal password As String, ByVal authType As ConnectionSP.AuthType, JobID As Guid) As ConnectionSP
+    Public Shared Function GetSharepointConnection(ByVal url As String, ByVal username As String, ByVal password As String, ByVal authType As ConnectionSP.AuthType, Optional JobID As Guid = Nothing) As ConnectionSP
         Dim AccessToken As String = Nothing
 
         If authType = ConnectionSP.AuthType.SPAccessToken Then

@@ -39,9 +39,9 @@ Public Class ConnectionSF
             ' Sixty-second timeout per SOAP call.
             _SFBinding.Timeout = 60000
             If UseSandbox Then
-                _SFBinding.Url = "https://test.salesforce.com/services/Soap/u/45.0"
+                _SFBinding.Url = My.Settings.dalreVex_Sync_Shared_SFService_SforceService.Replace("//login.", "//test.")
             Else
-                _SFBinding.Url = "https://login.salesforce.com/services/Soap/u/45.0"
+                _SFBinding.Url = My.Settings.dalreVex_Sync_Shared_SFService_SforceService
             End If
 
             ' Login goes to the sandbox or production login endpoint. The reply's serverUrl then

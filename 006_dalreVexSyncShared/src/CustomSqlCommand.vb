@@ -238,6 +238,14 @@ Public Class CustomSqlCommand
     Private _HavingClause As String
     Private _GroupByClause As String
 
+    ''' <summary>The job's id, or an empty id for a command built without a job.</summary>
+    Protected ReadOnly Property JobID As Guid
+        Get
+            If _Job Is Nothing Then Return Guid.Empty
+            Return _Job.JobID
+        End Get
+    End Property
+
     Public Sub New(ByVal Statement As String, ByVal ParameterString As String)
         Me.New(Statement, Nothing, ParameterString)
     End Sub
@@ -910,7 +918,7 @@ Public Class CustomSqlCommand
             End If
         Catch ex As Exception
             ' Errors are only logged, at Information level, and the result stays False.
-            LogHelper.Log(ex.Message & ": " & Expr, "Expression Error", _Job.JobID, TraceEventType.Information)
+            LogHelper.Log(ex.Message & ": " & Expr, "Expression Error", JobID, TraceEventType.Information)
         End Try
 
         Return _Result
@@ -1005,7 +1013,7 @@ Public Class CustomSqlCommand
                             ct.Value = val
                             ct.DataType = DataType
                             Select Case DataType
-                                Case SchemaHelper.DataTypes.dateandtime, SchemaHelper.DataTypes.datetext, SchemaHelper.DataTypes.text, SchemaHelper.DataTypes.longtext, SchemaHelper.DataTypes.textnounderscore
+                                Case SchemaHelper.DataTypes.dateandtime, SchemaHelper.DataTypes.datetype, SchemaHelper.DataTypes.text, SchemaHelper.DataTypes.longtext, SchemaHelper.DataTypes.textnounderscore
                                     ' Text and date values are quoted with embedded quotes
                                     ' doubled, so rebuilt clauses and the IF expression read
                                     ' them as literals: O'Brien becomes 'O''Brien'. Other
@@ -1022,7 +1030,7 @@ Public Class CustomSqlCommand
         ' The caches were built from the old values; resetting makes fields, clauses, the key
         ' field and IfResult rebuild from the new ones.
         ResetCachedVariables()
-        If Vars.Inst.Debug Then LogHelper.Log(toString, "CustomCommand", _Job.JobID, TraceEventType.Information)
+        If Vars.Inst.Debug Then LogHelper.Log(toString, "CustomCommand", JobID, TraceEventType.Information)
     End Sub
 
     ''' <summary>

@@ -436,7 +436,7 @@ Public Class DFImport
         Return Result
     End Function
 
-    Public Shared Function GetFormTemplate(ByVal Job As JobDataSet.JobRow, ByVal MsgSender As MessageSender, ByVal ForceRefresh As Boolean) As String
+    Public Shared Function GetFormTemplate(ByVal Job As JobDataSet.JobRow, ByVal MsgSender As MessageSender, Optional ByVal ForceRefresh As Boolean = False) As String
         Dim Result As String = Nothing
         If ForceRefresh = False Then
             Result = FileHelper.GetFormTemplate(Job.JobID)
@@ -516,7 +516,7 @@ Public Class DFImport
     ''' Chooses the fetch mode. UseUnRead wins; otherwise a non-empty RecordId fetches that one
     ''' submission, and an empty one lists by date.
     ''' </summary>
-    Public Shared Function GetSubmissions(ByRef Job As JobDataSet.JobRow, ByVal PopulateSubmissions As Boolean, ByVal MsgSender As MessageSender, ByVal ReturnFirst As Boolean, ByVal UseUnRead As Boolean, ByVal RecordId As String, ByVal SaveCache As Boolean, ByVal TrackRecordKeys As Boolean, ByRef Result As JobResult, ByVal IsEdit As Boolean, ByVal BeginDate As Date, ByVal EndDate As Date, ByRef PreviousSubmissions As SubmissionKeyDataSet, ByVal ReturnSubmissions As Boolean, ByRef SubmissionListManager As SubmissionListManager, ByVal ExportOnce As Boolean, ByVal SaveError As Boolean, ByVal Template As DFTemplate, ByVal LimitCount As Boolean, ByVal BackgroundDownload As Boolean, ByVal IsDelete As Boolean) As List(Of DFObjects.Submission)
+    Public Shared Function GetSubmissions(ByRef Job As JobDataSet.JobRow, ByVal PopulateSubmissions As Boolean, ByVal MsgSender As MessageSender, ByVal ReturnFirst As Boolean, ByVal UseUnRead As Boolean, ByVal RecordId As String, ByVal SaveCache As Boolean, ByVal TrackRecordKeys As Boolean, ByRef Result As JobResult, ByVal IsEdit As Boolean, ByVal BeginDate As Date, ByVal EndDate As Date, ByRef PreviousSubmissions As SubmissionKeyDataSet, ByVal ReturnSubmissions As Boolean, ByRef SubmissionListManager As SubmissionListManager, ByVal ExportOnce As Boolean, ByVal SaveError As Boolean, ByVal Template As DFTemplate, Optional ByVal LimitCount As Boolean = False, Optional ByVal BackgroundDownload As Boolean = False, Optional ByVal IsDelete As Boolean = False) As List(Of DFObjects.Submission)
         Dim MakeDataFlat As Boolean = JobHelper.GetMakeDataFlat(Job)
 
         If UseUnRead = True Then

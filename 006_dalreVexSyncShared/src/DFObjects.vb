@@ -310,7 +310,7 @@ Public Class DFObjects
             End If
         End Sub
 
-        Public Sub EndCurrentGroupResponse(EndAllGroups As Boolean, Explode As Boolean)
+        Public Sub EndCurrentGroupResponse(Optional EndAllGroups As Boolean = False, Optional Explode As Boolean = False)
             If CurrentGroup IsNot Nothing Then
                 ' Repeating and single-selection-component groups get a 1-based row number, so the
                 ' first repeat (Index 0) gets "1" under the key Name & "__row".

@@ -33,7 +33,7 @@ Public Class DFObjectsCustom
         ' Types from mscorlib (String, Int32, DateTime, List(Of T) and so on) are written as
         ' items or groups; any other field type is walked field by field and prefixed with its
         ' type name.
-        If Field.FieldType.Module.ScopeName = "CommonLanguageRuntimeLibrary" Then
+        If Field.FieldType.Module Is GetType(Object).Module Then
             If IsGenericList(Field.FieldType) Then
                 Dim objType As Type = Field.FieldType.GetGenericArguments()(0)
                 If objType.IsValueType Then
@@ -104,7 +104,7 @@ Public Class DFObjectsCustom
         ' With FromTemplate set, a Nothing object still produces blank responses for its plain
         ' fields.
         If o IsNot Nothing Or FromTemplate Then
-            If Field.FieldType.Module.ScopeName = "CommonLanguageRuntimeLibrary" Then
+            If Field.FieldType.Module Is GetType(Object).Module Then
                 If IsGenericList(Field.FieldType) Then
                     Dim objType As Type = Field.FieldType.GetGenericArguments()(0)
 

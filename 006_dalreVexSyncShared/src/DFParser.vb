@@ -321,7 +321,7 @@ Public Class DFParser
         Return tgr
     End Function
 
-    Public Shared Function ParseSubmissionDocument(ByVal xDoc As XmlDocument, ByVal MakeDataFlat As Boolean, ByVal SavePreview As Boolean, ByVal SaveArchive As Boolean, ByVal SaveError As Boolean, ByVal Template As DFTemplate, ByVal WebserviceId As String, ByVal DoFullParse As Boolean, ByVal IsDelete As Boolean) As DFObjects.Submission
+    Public Shared Function ParseSubmissionDocument(ByVal xDoc As XmlDocument, ByVal MakeDataFlat As Boolean, ByVal SavePreview As Boolean, ByVal SaveArchive As Boolean, ByVal SaveError As Boolean, ByVal Template As DFTemplate, ByVal WebserviceId As String, Optional ByVal DoFullParse As Boolean = True, Optional ByVal IsDelete As Boolean = False) As DFObjects.Submission
         If Not xDoc Is Nothing AndAlso xDoc.ChildNodes.Count = 1 Then
             Dim TempNode As XmlNode = xDoc.ChildNodes(0)
             ' Nothing for JobID gives Guid.Empty. No cache is saved and the record is not
@@ -944,7 +944,7 @@ Public Class DFParser
                         tempSubmission.Responses.Add(New DFObjects.Response("Nickname", Nickname))
 
                         Dim GpsPoint As New GpsPoint(OneLine(0), OneLine(1))
-                        tempSubmission.Responses.Add(New DFObjects.Response("Latitude", GpsPoint(GpsFormat)))
+                        tempSubmission.Responses.Add(New DFObjects.Response("Latitude", GpsPoint.Latitude(GpsFormat)))
                         tempSubmission.Responses.Add(New DFObjects.Response("Longitude", GpsPoint.Longitude(GpsFormat)))
 
                         tempSubmission.Responses.Add(New DFObjects.Response("Altitude", OneLine(2)))
@@ -1262,7 +1262,7 @@ Public Class DFParser
     ''' <param name="FleetmaticsSettings"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Shared Function GetTemplateFromTemplate(ByVal stResponse As String, ByVal JobID As Guid, ByVal ConvertGridToTable As Boolean, ByVal ExpandSingleRepeats As Boolean, ByVal NetworkFleet As Boolean, ByVal NetworkfleetSettings As NetworkfleetDataSet, ByVal Fleetmatics As Boolean, ByVal FleetmaticsSettings As FleetmaticsDataSet) As DFTemplate
+    Public Shared Function GetTemplateFromTemplate(ByVal stResponse As String, ByVal JobID As Guid, Optional ByVal ConvertGridToTable As Boolean = False, Optional ByVal ExpandSingleRepeats As Boolean = False, Optional ByVal NetworkFleet As Boolean = False, Optional ByVal NetworkfleetSettings As NetworkfleetDataSet = Nothing, Optional ByVal Fleetmatics As Boolean = False, Optional ByVal FleetmaticsSettings As FleetmaticsDataSet = Nothing) As DFTemplate
 
         'EXPLANATION: The json parser converts the repeated buckets to arrays, but does not preserve the order, so we change it to
         'the old xml look alike before parsing down the dataset in ParseGroupResponse() we use the Dataset to update the document structure

@@ -529,9 +529,9 @@ Public Class DFRequest
         Try
             If Vars.Inst.EndJobs Then Exit Try
             Dim webService As FormServiceService = GetService(JobID, JobName, MsgSender, AttemptNumber)
-            If Vars.Inst.Debug Then LogHelper.Log(webService.Url & " deleteLookupTableData3(" & UserName & ", ..., " & LookupKey & ", 2, " & Convert.ToInt32(IsFinalRequest) & ")", functionName, JobID, TraceEventType.Information)
+            If Vars.Inst.Debug Then LogHelper.Log(webService.Url & " deleteLookupTableData3(" & UserName & ", ..., " & LookupKey & ", 2, " & System.Convert.ToInt32(IsFinalRequest) & ")", functionName, JobID, TraceEventType.Information)
             ' IsFinalRequest is sent as 0 or 1.
-            response = webService.deleteLookupTableData3(UserName, Password, LookupKey, 2, True, Convert.ToInt32(IsFinalRequest), True)
+            response = webService.deleteLookupTableData3(UserName, Password, LookupKey, 2, True, System.Convert.ToInt32(IsFinalRequest), True)
             If Vars.Inst.Debug Then LogHelper.Log(response, functionName, JobID, TraceEventType.Information)
             Dim payloadError As String = DFParser.CheckPayloadForError(response, True)
             If payloadError <> "" Then
@@ -558,9 +558,9 @@ Public Class DFRequest
             If Vars.Inst.EndJobs Then Exit Try
             Dim webService As FormServiceService = GetService(JobID, JobName, MsgSender, AttemptNumber)
             If Vars.Inst.Debug Then LogHelper.Log(webService.Url & " appendLookupTableData3(" & UserName & ", ..., " & LookupName &
-                    ", " & Description & ", " & LookupKey & ", " & Payload & ", 2, " & Convert.ToInt32(IsFinalRequest) & ")", functionName, JobID, TraceEventType.Information)
+                    ", " & Description & ", " & LookupKey & ", " & Payload & ", 2, " & System.Convert.ToInt32(IsFinalRequest) & ")", functionName, JobID, TraceEventType.Information)
             ' IsFinalRequest is sent as 0 or 1.
-            response = webService.appendLookupTableData3(UserName, Password, LookupName, Description, LookupKey, Payload, 2, True, Convert.ToInt32(IsFinalRequest), True)
+            response = webService.appendLookupTableData3(UserName, Password, LookupName, Description, LookupKey, Payload, 2, True, System.Convert.ToInt32(IsFinalRequest), True)
 
             ' Counted before the payload-error check, so every attempt the server answers adds the
             ' payload bytes again.
@@ -593,9 +593,9 @@ Public Class DFRequest
         Try
             If Vars.Inst.EndJobs Then Exit Try
             Dim webService As FormServiceService = GetService(JobID, JobName, MsgSender, AttemptNumber)
-            If Vars.Inst.Debug Then LogHelper.Log(webService.Url & " addLookupTableData3(" & AccountName & ", " & UserName & ", ..., " & LookupName & ", " & Description & ", " & Payload & ", 2, " & Convert.ToInt32(IsFinalRequest) & "," & Convert.ToInt32(EncryptOnServer) & ")", functionName, JobID, TraceEventType.Information)
+            If Vars.Inst.Debug Then LogHelper.Log(webService.Url & " addLookupTableData3(" & AccountName & ", " & UserName & ", ..., " & LookupName & ", " & Description & ", " & Payload & ", 2, " & System.Convert.ToInt32(IsFinalRequest) & "," & System.Convert.ToInt32(EncryptOnServer) & ")", functionName, JobID, TraceEventType.Information)
             ' IsFinalRequest and EncryptOnServer are each sent as 0 or 1.
-            response = webService.addLookupTableData3(AccountName, UserName, Password, LookupName, Description, Payload, 2, True, Convert.ToInt32(IsFinalRequest), True, Convert.ToInt32(EncryptOnServer), True)
+            response = webService.addLookupTableData3(AccountName, UserName, Password, LookupName, Description, Payload, 2, True, System.Convert.ToInt32(IsFinalRequest), True, System.Convert.ToInt32(EncryptOnServer), True)
 
             ' Counted before the payload-error check, so every answered attempt adds the payload
             ' bytes again.
@@ -626,8 +626,8 @@ Public Class DFRequest
         Try
             If Vars.Inst.EndJobs Then Exit Try
             Dim webService As FormServiceService = GetService(JobID, JobName, MsgSender, AttemptNumber)
-            If Vars.Inst.Debug Then LogHelper.Log(webService.Url & " updateLookupTableData3(" & UserName & ", ..., " & LookupName & ", " & Description & ", " & LookupKey & ", " & Payload & ", 2, " & Convert.ToInt32(IsFinalRequest) & ")", functionName, JobID, TraceEventType.Information)
-            response = webService.updateLookupTableData3(UserName, Password, LookupName, Description, LookupKey, Payload, 2, True, Convert.ToInt32(IsFinalRequest), True)
+            If Vars.Inst.Debug Then LogHelper.Log(webService.Url & " updateLookupTableData3(" & UserName & ", ..., " & LookupName & ", " & Description & ", " & LookupKey & ", " & Payload & ", 2, " & System.Convert.ToInt32(IsFinalRequest) & ")", functionName, JobID, TraceEventType.Information)
+            response = webService.updateLookupTableData3(UserName, Password, LookupName, Description, LookupKey, Payload, 2, True, System.Convert.ToInt32(IsFinalRequest), True)
 
             ' Counted before the payload-error check, so every answered attempt adds the payload
             ' bytes again.

@@ -287,7 +287,7 @@ Public Class TemplateGroup
     ''' <summary>
     ''' GroupType is not set here and keeps its enum default.
     ''' </summary>
-    Public Sub New(Key As String, RepeatCount As Int32, IsConvertedGrid As Boolean, IsExpandedResponse As Boolean)
+    Public Sub New(Key As String, RepeatCount As Int32, IsConvertedGrid As Boolean, Optional IsExpandedResponse As Boolean = False)
         Me.Key = Key
         Me.RepeatCount = RepeatCount
         Me.IsConvertedGrid = IsConvertedGrid

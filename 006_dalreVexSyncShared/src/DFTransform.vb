@@ -29,7 +29,7 @@ Public Class DFTransform
             Dim FileName As String = FileSystemHelper.PathCombine(Job.AttachmentFileSystemType, Job.AttachmentBasePath, oRow.ExportPath)
             Dim trs As New SharedTransformer(oRow.ImageKey, FileName, Job)
             trs.StartGroup(0, 0, "")
-            If Vars.Inst.License.Features.HasFlag(Features.ExcelReports) Then
+            If Vars.Inst.License.Features.HasFlag(SharedConstants.Features.ExcelReports) Then
                 trs.PopulatePdfReport(Submission, PdfUrl, PdfFileName, True, MsgSender, Job.JobID, Job.JobName, IsEdit)
                 trs.PopulateExcelReport(Submission, ExcelUrl, ExcelFileName, True, MsgSender, Job.JobID, Job.JobName, IsEdit)
             End If
@@ -88,7 +88,7 @@ Public Class DFTransform
         If (Schema Is Nothing) Then Return Nothing
         Dim tr As New SharedTransformer(Schema, Job, Fields)
         tr.StartGroup(0, 0, "")
-        If Vars.Inst.License.Features.HasFlag(Features.ExcelReports) Then
+        If Vars.Inst.License.Features.HasFlag(SharedConstants.Features.ExcelReports) Then
             tr.PopulatePdfReport(Submission, PdfUrl, PdfFileName, False, MsgSender, Job.JobID, Job.JobName, IsEdit)
             tr.PopulateExcelReport(Submission, ExcelUrl, ExcelFileName, False, MsgSender, Job.JobID, Job.JobName, IsEdit)
         End If

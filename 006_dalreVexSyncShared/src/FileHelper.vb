@@ -1492,7 +1492,7 @@ Public Class FileHelper
         Return Nothing
     End Function
 
-    Public Shared Function GetSubmission(JobID As Guid, RecordId As String, IsError As Boolean, PreserveWhitespace As Boolean, IsEdit As Boolean, IsArchive As Boolean, ArchiveFilePath As String, IsDelete As Boolean) As XmlDocument
+    Public Shared Function GetSubmission(JobID As Guid, RecordId As String, IsError As Boolean, PreserveWhitespace As Boolean, IsEdit As Boolean, IsArchive As Boolean, Optional ArchiveFilePath As String = "", Optional IsDelete As Boolean = False) As XmlDocument
 
         Try
 

@@ -1541,4 +1541,50 @@ Public Class FileSystemHelper
         End Using
     End Function
 
+    ''' <summary>
+    ''' Set by the program that can ask the user to authorise a service (the UI's OAuth.CheckOAuth).
+    ''' </summary>
+    Public Shared OAuthHandler As Func(Of OAuthType, Boolean)
+
+    ''' <summary>
+    ''' True when the type needs no authorisation or its token is stored; otherwise the OAuthHandler,
+    ''' if one is set, is asked to authorise it.
+    ''' </summary>
+    Public Shared Function CheckFileSystemAuth(Type As FileSystemType) As Boolean
+        Select Case Type
+            Case FileSystemType.Dropbox
+                Return Vars.Inst.Vals.DropBoxToken <> "" OrElse RequestOAuth(OAuthType.Dropbox)
+            Case FileSystemType.Box
+                Return Vars.Inst.Vals.BoxToken <> "" OrElse RequestOAuth(OAuthType.Box)
+            Case FileSystemType.GoogleDrive
+                Return Vars.Inst.Vals.GoogleToken <> "" OrElse RequestOAuth(OAuthType.GoogleDrive)
+        End Select
+        Return True
+    End Function
+
+    Friend Shared Function RequestOAuth(Type As OAuthType) As Boolean
+        Return OAuthHandler IsNot Nothing AndAlso OAuthHandler(Type)
+    End Function
+
+    <Runtime.InteropServices.DllImport("mpr.dll", CharSet:=Runtime.InteropServices.CharSet.Unicode)>
+    Private Shared Function WNetGetConnection(localName As String, remoteName As StringBuilder, ByRef length As Integer) As Integer
+    End Function
+
+    ''' <summary>
+    ''' A path on a mapped drive ("Z:\x") becomes its UNC path ("\\server\share\x"), so that the
+    ''' service, which does not see the user's mapped drives, can reach it. Any other path is returned as it is.
+    ''' </summary>
+    Public Shared Function ConvertFilePathToUnc(FilePath As String) As String
+        If FilePath Is Nothing OrElse FilePath.Length < 2 OrElse FilePath(1) <> ":"c Then Return FilePath
+        Try
+            Dim Remote As New StringBuilder(512)
+            If WNetGetConnection(FilePath.Substring(0, 2), Remote, Remote.Capacity) = 0 Then
+                Return Remote.ToString().TrimEnd("\"c) & FilePath.Substring(2)
+            End If
+        Catch ex As Exception When TypeOf ex Is DllNotFoundException OrElse TypeOf ex Is EntryPointNotFoundException
+            ' No mapped drives off Windows.
+        End Try
+        Return FilePath
+    End Function
+
 End Class

@@ -18,22 +18,22 @@ Public Class InExcel
 			Try
 				If dtImport Is Nothing Then
 					Select Case ImportType
-						Case ExportType.Xls
+						Case ExportType.UXls
 							dtImport = ReadXlsFile(file.TempPath, Worksheet, HasHeader, JobID)
-						Case ExportType.Xlsx
+						Case ExportType.UXlsx
 							dtImport = ReadXlsxFile(file.TempPath, Worksheet, HasHeader, JobID)
-						' .xlam files go through the same ACE path as .xlsx.
-						Case ExportType.Xlam
+						' .xlsm files go through the same ACE path as .xlsx.
+						Case ExportType.UXlsm
 							dtImport = ReadXlsxFile(file.TempPath, Worksheet, HasHeader, JobID)
 					End Select
 				Else
 					Dim dtTemp As New DataTable
 					Select Case ImportType
-						Case ExportType.Xls
+						Case ExportType.UXls
 							dtTemp = ReadXlsFile(file.TempPath, Worksheet, HasHeader, JobID)
-						Case ExportType.Xlsx
+						Case ExportType.UXlsx
 							dtTemp = ReadXlsxFile(file.TempPath, Worksheet, HasHeader, JobID)
-						Case ExportType.Xlam
+						Case ExportType.UXlsm
 							dtTemp = ReadXlsxFile(file.TempPath, Worksheet, HasHeader, JobID)
 					End Select
 					' Merge adds any columns missing from the first file's table.

@@ -197,7 +197,7 @@ Public Class InFleetmatics
         Submission = Submissions(0)
     End Sub
 
-    Public Shared Sub PopulateSubmissions(ByVal JobID As Guid, ByRef Template As DFTemplate, ByRef Submissions As List(Of DFObjects.Submission), ByRef Settings As FleetmaticsDataSet, ByRef Connection As FleetmaticsConnection, ByRef Vehicles As Dictionary(Of String, VehicleAggregate))
+    Public Shared Sub PopulateSubmissions(ByVal JobID As Guid, ByRef Template As DFTemplate, ByRef Submissions As List(Of DFObjects.Submission), ByRef Settings As FleetmaticsDataSet, ByRef Connection As FleetmaticsConnection, Optional ByRef Vehicles As Dictionary(Of String, VehicleAggregate) = Nothing)
         ' Returns before settings are loaded, so an empty batch never touches the database or
         ' fails the settings checks.
         If Submissions Is Nothing OrElse Submissions.Count <= 0 Then Return ' Nothing to populate

@@ -2,8 +2,8 @@ Imports dalreVex.Sync.Model
 Imports dalreVex.Sync.ModelCs.NetworkfleetObjects
 Imports dalreVex.Sync.Networkfleet
 Imports dalreVex.Sync.Shared.LogHelper
-Imports DFObjects = PELTANIX.Custom.GF.DalreVex.SDK
-Imports DFTemplate = PELTANIX.DalreVex.Template
+Imports DFObjects = dalreVex.Sync.Shared.DFObjects
+Imports DFTemplate = dalreVex.Sync.Shared.DFTemplate
 
 ''' <summary>
 ''' Fills import tables of Networkfleet vehicles and drivers, and adds Networkfleet data to
@@ -433,7 +433,7 @@ Public Class InNetworkfleet
         ' Opens the Networkfleet group that every section below writes into.
         ' EndCurrentGroupResponse at the end must stay paired with it, including when no
         ' section adds anything.
-        Submission.AddGroupResponse(title, New PELTANIX.DalreVex.TemplateGroup(title, 1, False))
+        Submission.AddGroupResponse(title, New TemplateGroup(title, 1, False, False))
 
         ' PopulateVehicle carries VehicleFound. Vehicle-scoped sections run only when this
         ' response set holds the vehicle field itself; range sections need both dates.
@@ -459,7 +459,7 @@ Public Class InNetworkfleet
         If SettingsRow.VehicleAttributes And PopulateVehicle Then PopulateVehicleAttributes(Connection, VehicleKey, JobID, Submission, Vehicles)
         If SettingsRow.VehicleGroups And PopulateVehicle Then PopulateVehicleGroups(Connection, VehicleKey, JobID, Submission, Vehicles)
 
-        Submission.EndCurrentGroupResponse()
+        Submission.EndCurrentGroupResponse(False, False)
     End Sub
 
     ''' <summary>

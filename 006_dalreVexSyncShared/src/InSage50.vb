@@ -10,7 +10,7 @@ Public Class InSage50
         Dim Import As New DataTable
         Import.TableName = "Upload"
 
-        Dim cn As OutConnectionLocal = ConnectionLocal.GetSage50Connection(Job)
+        Dim cn As Interfaces.ISage50 = ConnectionLocal.GetSage50Connection(Job)
 
         ' The "Upload" table above is not returned; the caller gets the connection's table.
         Return cn.GetCustomerList()
@@ -22,7 +22,7 @@ Public Class InSage50
         Dim Import As New DataTable
         Import.TableName = "Upload"
 
-        Dim cn As OutConnectionLocal = ConnectionLocal.GetSage50Connection(Job)
+        Dim cn As Interfaces.ISage50 = ConnectionLocal.GetSage50Connection(Job)
 
         Return cn.GetItemList()
 

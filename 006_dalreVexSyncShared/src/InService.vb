@@ -11,19 +11,19 @@ Imports DFObjects
 Public Class InService
     Public Shared Sub DownloadDevices(ByRef Job As JobDataSet.JobRow, ByVal Device As DeviceDataSet, ByVal MsgSender As MessageSender)
 
-        GetDevices(Job, Device, MsgSender)
+        DFImport.GetDevices(Job, Device, MsgSender)
 
     End Sub
     Public Shared Sub DownloadReportTemplates(ByRef Job As JobDataSet.JobRow, ByVal ReportTemplate As ReportTemplateDataSet, ByVal MsgSender As MessageSender, ByVal ForceRefresh As Boolean)
 
-        GetReportTemplates(Job, MsgSender, ReportTemplate, ForceRefresh)
+        DFImport.GetReportTemplates(Job, MsgSender, ReportTemplate, ForceRefresh)
 
     End Sub
     Public Shared Sub DownloadTracks(ByRef Job As JobDataSet.JobRow, ByRef Tracks As List(Of Submission), ByVal Device As DeviceDataSet, ByVal MsgSender As MessageSender, ByVal SaveToDisk As Boolean, ByVal Result As JobResult)
 
         ' Tracks is replaced rather than appended to, unlike the submission lists, which keep
         ' their existing entries.
-        Tracks = GetGpsTracks(Job, Device, SaveToDisk, MsgSender, Result)
+        Tracks = DFImport.GetGpsTracks(Job, Device, SaveToDisk, MsgSender, Result)
 
     End Sub
 
@@ -67,7 +67,7 @@ Public Class InService
         ' command thread.
         '###############################################################################################################
 
-        Submissions.AddRange(GetSubmissions(Job, GetArchive, MsgSender, IsGetAll, IsEdit, SubmissionKey, FirstOnly, UseSinceDate, Result, UseEndDate, BeginDate, EndDate, SubmissionKeyDataSet, GetDeleted, SubmissionListManager, GetAll, CreateFullEditFile, Template, UseFirstRowHeader, True, SaveSubmissionKey))
+        Submissions.AddRange(DFImport.GetSubmissions(Job, GetArchive, MsgSender, IsGetAll, IsEdit, SubmissionKey, FirstOnly, UseSinceDate, Result, UseEndDate, BeginDate, EndDate, SubmissionKeyDataSet, GetDeleted, SubmissionListManager, GetAll, CreateFullEditFile, Template, UseFirstRowHeader, True, SaveSubmissionKey))
 
     End Sub
 
@@ -180,7 +180,7 @@ Public Class InService
 
         ' First pass fetches new submissions. The edit and delete passes below reuse the same
         ' flags, dates and key set, so keys recorded by one pass are visible to the next.
-        Submissions.AddRange(GetSubmissions(Job, GetArchive, MsgSender, ReturnFirst, IsGetAll, SubmissionKey, IsEdit, SaveSubmissionKey, Result, False, BeginDate, EndDate, SubmissionKeyDataSet, UseSinceDate, SubmissionListManager, GetAll, CreateFullEditFile, Template, UseFirstRowHeader))
+        Submissions.AddRange(DFImport.GetSubmissions(Job, GetArchive, MsgSender, ReturnFirst, IsGetAll, SubmissionKey, IsEdit, SaveSubmissionKey, Result, False, BeginDate, EndDate, SubmissionKeyDataSet, UseSinceDate, SubmissionListManager, GetAll, CreateFullEditFile, Template, UseFirstRowHeader))
 
         If GetEdits Then
             ' The edit list is created only when edits are requested. A caller passing Nothing
@@ -188,7 +188,7 @@ Public Class InService
             If SubmissionsEdit Is Nothing Then
                 SubmissionsEdit = New List(Of Submission)
             End If
-            SubmissionsEdit.AddRange(GetSubmissions(Job, GetArchive, MsgSender, ReturnFirst, IsGetAll, SubmissionKey, IsEdit, SaveSubmissionKey, Result, True, BeginDate, EndDate, SubmissionKeyDataSet, UseSinceDate, SubmissionListManager, GetAll, CreateFullEditFile, Template, UseFirstRowHeader))
+            SubmissionsEdit.AddRange(DFImport.GetSubmissions(Job, GetArchive, MsgSender, ReturnFirst, IsGetAll, SubmissionKey, IsEdit, SaveSubmissionKey, Result, True, BeginDate, EndDate, SubmissionKeyDataSet, UseSinceDate, SubmissionListManager, GetAll, CreateFullEditFile, Template, UseFirstRowHeader))
         End If
 
         If GetDeleted1 Then
@@ -196,7 +196,7 @@ Public Class InService
                 SubmissionsDelete = New List(Of Submission)
             End If
             ' The two trailing arguments mark this pass as the deleted-submission request.
-            SubmissionsDelete.AddRange(GetSubmissions(Job, GetArchive, MsgSender, ReturnFirst, IsGetAll, SubmissionKey, IsEdit, SaveSubmissionKey, Result, False, BeginDate, EndDate, SubmissionKeyDataSet, UseSinceDate, SubmissionListManager, GetAll, CreateFullEditFile, Template, UseFirstRowHeader, False, True))
+            SubmissionsDelete.AddRange(DFImport.GetSubmissions(Job, GetArchive, MsgSender, ReturnFirst, IsGetAll, SubmissionKey, IsEdit, SaveSubmissionKey, Result, False, BeginDate, EndDate, SubmissionKeyDataSet, UseSinceDate, SubmissionListManager, GetAll, CreateFullEditFile, Template, UseFirstRowHeader, False, True))
         End If
 
         If SaveSubmissionKey Then
@@ -221,7 +221,7 @@ Public Class InService
     End Sub
     Public Shared Sub LoadGpsTracks(ByVal Job As JobDataSet.JobRow, ByRef Tracks As List(Of Submission), ByVal Device As DeviceDataSet, ByVal FileName As String, ByVal IsError As Boolean, ByVal IsPreview As Boolean)
 
-        Tracks = GetGpsTracksFromFile(Job.JobID, Device, IsPreview, IsError, FileName, Job.GpsFormat)
+        Tracks = DFImport.GetGpsTracksFromFile(Job.JobID, Device, IsPreview, IsError, FileName, Job.GpsFormat)
 
     End Sub
     Public Shared Sub LoadSubmission(ByRef Job As JobDataSet.JobRow, ByVal Recordid As String, ByVal RecordKey As String, ByVal IsError As Boolean, ByRef Submission As Object, ByVal IsEdit As Boolean, ByVal ShowBlankFields As Boolean, ByVal IsArchive As Boolean, ByVal MsgSender As MessageSender, ByVal Result As JobResult, ByVal SubmissionListManager As SubmissionListManager, ByVal Template As DFTemplate, ByVal IsDelete As Boolean)
@@ -241,7 +241,7 @@ Public Class InService
             End If
 
             ' Looks up the record by key on the server, with archived submissions included.
-            Dim Subs As List(Of Submission) = GetSubmissions(Job, True, MsgSender, False, False, RecordKey, False, False, Result, IsEdit, Nothing, Nothing, Nothing, True, SubmissionListManager, False, IsError, Template)
+            Dim Subs As List(Of Submission) = DFImport.GetSubmissions(Job, True, MsgSender, False, False, RecordKey, False, False, Result, IsEdit, Nothing, Nothing, Nothing, True, SubmissionListManager, False, IsError, Template)
 
             ' Any count other than one leaves Submission with the value the caller passed in.
             If Subs.Count = 1 Then
@@ -260,12 +260,12 @@ Public Class InService
         Dim IsRefresh As Boolean = Not IsError
         Dim ArchivePhotos As Boolean = Job.ArchiveSubmissions
         If IsError Then ArchivePhotos = False
-        Submission = ParseSubmissionDocument(xdoc, MakeDataFlat, IsRefresh, ArchivePhotos, False, Template, Job.UserName, , IsDelete)
+        Submission = DFParser.ParseSubmissionDocument(xdoc, MakeDataFlat, IsRefresh, ArchivePhotos, False, Template, Job.UserName, , IsDelete)
 
     End Sub
     Public Shared Sub LoadNextGpsTracks(ByVal Job As JobDataSet.JobRow, ByRef Tracks As List(Of Submission), ByVal Device As DeviceDataSet, ByRef FileName As String)
 
-        Tracks = GetGpsTracksFromFile(Job.JobID, Device, False, False, FileName, Job.GpsFormat)
+        Tracks = DFImport.GetGpsTracksFromFile(Job.JobID, Device, False, False, FileName, Job.GpsFormat)
 
     End Sub
     Public Shared Sub LoadNextSubmission(ByVal Job As JobDataSet.JobRow, ByRef stName As String, ByRef Submission As Object, ByVal LastFileName As String, ByRef IsEdit As Boolean, ByVal Template As DFTemplate, ByRef IsDelete As Boolean)
@@ -274,24 +274,24 @@ Public Class InService
         Dim MakeDataFlat As Boolean = JobHelper.GetMakeDataFlat(Job)
         Dim IsRefresh As Boolean = True
 
-        Submission = ParseSubmissionDocument(xdoc, MakeDataFlat, IsRefresh, False, False, Template, Job.UserName, , IsDelete)
+        Submission = DFParser.ParseSubmissionDocument(xdoc, MakeDataFlat, IsRefresh, False, False, Template, Job.UserName, , IsDelete)
 
     End Sub
 
     Public Shared Sub TransformSubmissionResult(ByVal Job As JobDataSet.JobRow, ByVal Schema As SchemaDataSet, ByVal Submission As Submission, ByVal MsgSender As MessageSender, ByRef ResultTable As DataTable, ByRef PdfUrl As String, ByRef PdfFileName As String, ByRef ExcelUrl As String, ByRef ExcelFileName As String, ByVal IsEdit As Boolean, ByVal Fields As Dictionary(Of String, CustomField), ByVal IsDelete As Boolean)
 
-        ResultTable = GetResultTable(Job, Schema, Submission, MsgSender, PdfUrl, PdfFileName, ExcelUrl, ExcelFileName, IsEdit, Fields, Job.ExpandSingleRepeats, IsDelete)
+        ResultTable = DFTransform.GetResultTable(Job, Schema, Submission, MsgSender, PdfUrl, PdfFileName, ExcelUrl, ExcelFileName, IsEdit, Fields, Job.ExpandSingleRepeats, IsDelete)
 
     End Sub
     Public Shared Sub TransformSubmissionAttachment(ByVal Job As JobDataSet.JobRow, ByVal Submission As Submission, ByVal Image As ImageDataSet, ByVal MsgSender As MessageSender, ByRef AttachmentTable As DataTable, ByRef PdfUrl As String, ByRef PdfFileName As String, ByRef ExcelUrl As String, ByRef ExcelFileName As String, ByVal IsEdit As Boolean, ByVal Fields As Dictionary(Of String, CustomField), ByVal IsDelete As Boolean)
 
-        AttachmentTable = GetAttachmentTable(Job, Image, Submission, MsgSender, PdfUrl, PdfFileName, ExcelUrl, ExcelFileName, IsEdit, Fields, IsDelete)
+        AttachmentTable = DFTransform.GetAttachmentTable(Job, Image, Submission, MsgSender, PdfUrl, PdfFileName, ExcelUrl, ExcelFileName, IsEdit, Fields, IsDelete)
 
     End Sub
 
     Public Shared Sub ExportAttachmentTable(ByRef Job As JobDataSet.JobRow, ByVal AttachmentTable As DataTable, ByRef Result As JobResult, ByVal Cn As OutConnectionLocal, ByVal ResultTable As DataTable, ByVal IsEdit As Boolean, ByVal MsgSender As MessageSender, ByVal IsDelete As Boolean)
 
-        ExportAttachments(Job, AttachmentTable, Result, Cn, IsEdit, MsgSender, IsDelete)
+        DFExport.ExportAttachments(Job, AttachmentTable, Result, Cn, IsEdit, MsgSender, IsDelete)
 
     End Sub
 
@@ -332,7 +332,7 @@ Public Class InService
                 If Submissions Is Nothing Then
                     ' Only GetSubmission downloads from the server. Other commands use saved
                     ' preview submissions and fall back to a blank one built from the template.
-                    If Msg.Command = CommandType.GetSubmission Then
+                    If Msg.Command = SharedConstants.JobCommandType.GetSubmission Then
                         '###############################################################################################################
                         ' This is get submissions
                         '###############################################################################################################
@@ -345,14 +345,14 @@ Public Class InService
                     Else
                         Dim MakeDataFlat As Boolean = JobHelper.GetMakeDataFlat(Msg.Job)
 
-                        Submissions = GetPreviewSubmissions(Msg.Job.JobID, MakeDataFlat, False, Template, Msg.Job.UserName)
+                        Submissions = DFImport.GetPreviewSubmissions(Msg.Job.JobID, MakeDataFlat, False, Template, Msg.Job.UserName)
 
                         If Submissions.Count = 0 Then
                             ' FromTemplate is passed ByVal, so this affects only this call. It
                             ' stops Networkfleet and Fleetmatics data being added to a blank
                             ' submission.
                             FromTemplate = True
-                            Submissions = GetBlankSubmission(Msg.Job, MsgSender, Template, Msg.Networkfleet, Msg.Fleetmatics)
+                            Submissions = DFImport.GetBlankSubmission(Msg.Job, MsgSender, Template, Msg.Networkfleet, Msg.Fleetmatics)
                         End If
 
                     End If
@@ -362,18 +362,18 @@ Public Class InService
                 If Msg.Job.Networkfleet AndAlso FromTemplate = False Then
                     MsgSender.PostStatus(String.Format(My.Resources.General.StatusNetworkfleetRequesting, Msg.Job.JobName, "1", Submissions.Count), Msg.Job.JobID)
                     Using cn As Networkfleet.NetworkfleetConnection = Nothing
-                        Networkfleet.InNetworkfleet.PopulateSubmissions(Msg.Job.JobName, Msg.Job.JobID, Template, Submissions, Msg.Networkfleet, cn, Nothing, MsgSender)
+                        InNetworkfleet.PopulateSubmissions(Msg.Job.JobName, Msg.Job.JobID, Template, Submissions, Msg.Networkfleet, cn, Nothing, MsgSender)
                     End Using
                 End If
 
                 If Msg.Job.Fleetmatics AndAlso FromTemplate = False Then
                     MsgSender.PostStatus(String.Format(My.Resources.General.StatusFleetmaticsRequesting, Msg.Job.JobName), Msg.Job.JobID)
                     Using cn As Fleetmatics.FleetmaticsConnection = Nothing
-                        Fleetmatics.InFleetmatics.PopulateSubmissions(Msg.Job.JobID, Template, Submissions, Msg.Fleetmatics, cn)
+                        InFleetmatics.PopulateSubmissions(Msg.Job.JobID, Template, Submissions, Msg.Fleetmatics, cn)
                     End Using
                 End If
 
-                Trees = GetTrees(Submissions)
+                Trees = DFTree.GetTrees(Submissions)
 
             Case Model.JobTypes.Tracker
 
@@ -381,13 +381,13 @@ Public Class InService
                     ' With no temporary begin date, tracks come from the saved preview file;
                     ' otherwise they are downloaded.
                     If Msg.Job.TempBeginDate = DateTime.MinValue Then
-                        Submissions = GetGpsTracksFromFile(Msg.Job.JobID, Msg.Device, True, False, "", Msg.Job.GpsFormat)
+                        Submissions = DFImport.GetGpsTracksFromFile(Msg.Job.JobID, Msg.Device, True, False, "", Msg.Job.GpsFormat)
                     Else
-                        Submissions = GetGpsTracks(Msg.Job, Msg.Device, False, MsgSender, Result)
+                        Submissions = DFImport.GetGpsTracks(Msg.Job, Msg.Device, False, MsgSender, Result)
                     End If
                 End If
 
-                Trees = GetTrees(Submissions)
+                Trees = DFTree.GetTrees(Submissions)
 
         End Select
 

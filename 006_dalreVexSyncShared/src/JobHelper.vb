@@ -1519,11 +1519,11 @@ Public Class JobHelper
                     If JobRow.IsLastEndDateNull Then JobRow.LastEndDate = Nothing
                     If JobRow.IsRemoveFromServerNull Then JobRow.RemoveFromServer = False
                     If JobRow.IsSubmissionExportFolderNull Then JobRow.SubmissionExportFolder = ""
-                    If JobRow.IsAuthorizationTypeNull Then JobRow.AuthorizationType = AuthorizationType.SubmissionDate
+                    If JobRow.IsAuthorizationTypeNull Then JobRow.AuthorizationType = ConnectionSP.AuthType.SPClaims
                     If JobRow.IsExportPathNull Then JobRow.ExportPath = ""
                     If JobRow.IsIsFirstUnreadRunNull Then JobRow.IsFirstUnreadRun = True
                     If JobRow.IsDelimiterNull Then JobRow.Delimiter = "0009"
-                    If JobRow.IsLineEndingNull Then JobRow.LineEnding = LineEndingType.Rn
+                    If JobRow.IsLineEndingNull Then JobRow.LineEnding = LineEnding.CrLf
                     If JobRow.IsDelimiterUseUnicodeNull Then JobRow.DelimiterUseUnicode = True
                     If JobRow.IsAttachmentBasePathNull Then JobRow.AttachmentBasePath = ""
                     If JobRow.IsArchiveSubmissionsNull Then JobRow.ArchiveSubmissions = Vars.Inst.Vals.ArchiveDefault
@@ -1550,13 +1550,13 @@ Public Class JobHelper
                     If JobRow.IsTempEndDateNull Then JobRow.TempEndDate = Nothing
                     If JobRow.IsLastBeginDateNull Then JobRow.LastBeginDate = Nothing
                     If JobRow.IsLastEndDateNull Then JobRow.LastEndDate = Nothing
-                    If JobRow.IsAuthorizationTypeNull Then JobRow.AuthorizationType = AuthorizationType.SubmissionDate
+                    If JobRow.IsAuthorizationTypeNull Then JobRow.AuthorizationType = ConnectionSP.AuthType.SPClaims
                     If JobRow.IsExportPathNull Then JobRow.ExportPath = ""
                     If JobRow.IsIsFirstUnreadRunNull Then JobRow.IsFirstUnreadRun = True
                     If JobRow.IsDelimiterNull Then JobRow.Delimiter = "0009"
-                    If JobRow.IsLineEndingNull Then JobRow.LineEnding = LineEndingType.Rn
+                    If JobRow.IsLineEndingNull Then JobRow.LineEnding = LineEnding.CrLf
                     If JobRow.IsDelimiterUseUnicodeNull Then JobRow.DelimiterUseUnicode = True
-                    If JobRow.IsGpsFormatNull Then JobRow.GpsFormat = GpsFormatType.Continuous
+                    If JobRow.IsGpsFormatNull Then JobRow.GpsFormat = 0
                     If JobRow.IsRemoveFromServerNull Then JobRow.RemoveFromServer = False
                     If JobRow.IsUseUnReadDataNull Then JobRow.UseUnReadData = False
                     If JobRow.IsArchiveSubmissionsNull Then JobRow.ArchiveSubmissions = False
@@ -1604,7 +1604,7 @@ Public Class JobHelper
             If JobRow.IsEmailAttachFileNull Then JobRow.EmailAttachFile = False
             If JobRow.IsScheduleNull Then JobRow.Schedule = False
             If JobRow.IsScheduleIntervalNull Then JobRow.ScheduleInterval = 0
-            If JobRow.IsScheduleIntervalTypeNull Then JobRow.ScheduleIntervalType = ScheduleIntervalTypeType.Minutes
+            If JobRow.IsScheduleIntervalTypeNull Then JobRow.ScheduleIntervalType = ScheduleType.Minute
             If JobRow.IsScheduleDaysNull Then JobRow.ScheduleDays = ""
             ' Only null values are replaced. The default schedule runs from 00:00 to 23:59 on a
             ' fixed date.

@@ -57,7 +57,7 @@ Public Class JobRun
       SubmissionListManager = New SubmissionListManager(Msg.Job.JobID, Msg.Job.UserName, Msg.Job.TempBeginDate)
 
       'get template text from form code
-      customForm = DFImport.GetFormTemplate(Msg.Job, MsgSender)
+      customForm = DFImport.GetFormTemplate(Msg.Job, MsgSender, False)
 
       Template = DFParser.GetTemplateFromTemplate(customForm, Msg.Job.JobID, Msg.Job.ConvertGridToTable, Msg.Job.ExpandSingleRepeats, Msg.Job.Networkfleet, Msg.Networkfleet, Msg.Job.Fleetmatics, Msg.Fleetmatics)
 
@@ -77,7 +77,7 @@ Public Class JobRun
       Try
         MsgSender.PostStatus(String.Format(My.Resources.General.StatusReceiving, Msg.Job.JobName), Msg.Job.JobID)
         If Msg.Command = CommandType.StoredProcedure Then 'download background job
-          InService.DownloadSubmissions(Msg.Job, Submissions, Msg.Source, Result, MsgSender, , Msg.Command, "", ErrorSubmissions, SubmissionListManager, Template, AllSubmissions)
+          InService.DownloadSubmissions(Msg.Job, Submissions, Msg.Source, Result, MsgSender, False, Msg.Command, "", ErrorSubmissions, SubmissionListManager, Template, AllSubmissions)
           ' The preview shows new, failed and previously received submissions together in one
           ' list.
           Submissions.AddRange(ErrorSubmissions)
@@ -118,8 +118,8 @@ Public Class JobRun
         Try
           MsgSender.PostStatus(String.Format(My.Resources.General.StatusTransforming, Msg.Job.JobName), Msg.Job.JobID)
           Dim sVal1 As String = "", sVal2 As String = "", sVal3 As String = "", sVal4 As String = ""
-          InService.TransformSubmissionResult(Msg.Job, Msg.Schema, Submissions(i), MsgSender, NewResults, sVal1, sVal2, sVal3, sVal4, , GridFields)
-          InService.TransformSubmissionAttachment(Msg.Job, Submissions(i), Msg.Image, MsgSender, NewAttachments, sVal1, sVal2, sVal3, sVal4, , GridFields)
+          InService.TransformSubmissionResult(Msg.Job, Msg.Schema, Submissions(i), MsgSender, NewResults, sVal1, sVal2, sVal3, sVal4, False, GridFields, False)
+          InService.TransformSubmissionAttachment(Msg.Job, Submissions(i), Msg.Image, MsgSender, NewAttachments, sVal1, sVal2, sVal3, sVal4, False, GridFields, False)
           OutLocal.ValidateResultsTableDownload(Msg.Job, NewResults)
           OutLocal.ValidateAttachmentTable(Msg.Job, NewAttachments, Result)
           If NewResults IsNot Nothing Then
@@ -184,7 +184,7 @@ Public Class JobRun
     Try
       MsgSender.PostStatus(String.Format(My.Resources.General.StatusInitializingJob, Msg.Job.JobName), Msg.Job.JobID)
       SubmissionListManager = New SubmissionListManager(Msg.Job.JobID, Msg.Job.UserName, Msg.Job.BeginDate)
-      Template = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender), Msg.Job.JobID, Msg.Job.ConvertGridToTable, Msg.Job.ExpandSingleRepeats) 'get template text from form code
+      Template = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender, False), Msg.Job.JobID, Msg.Job.ConvertGridToTable, Msg.Job.ExpandSingleRepeats, False, Nothing, False, Nothing) 'get template text from form code
     Catch ex As Exception
       successFlag = False
       LogHelper.Log(ex, title, Msg.Job.JobID)
@@ -262,7 +262,7 @@ Public Class JobRun
       SubmissionListManager = New SubmissionListManager(Msg.Job.JobID, Msg.Job.UserName, Msg.Job.BeginDate)
 
       'get template text from form code
-      customForm = DFImport.GetFormTemplate(Msg.Job, MsgSender)
+      customForm = DFImport.GetFormTemplate(Msg.Job, MsgSender, False)
       Template = DFParser.GetTemplateFromTemplate(customForm, Msg.Job.JobID, Msg.Job.ConvertGridToTable, Msg.Job.ExpandSingleRepeats, Msg.Job.Networkfleet, Msg.Networkfleet, Msg.Job.Fleetmatics, Msg.Fleetmatics)
 
       'define grid field names and types
@@ -282,7 +282,7 @@ Public Class JobRun
         ' copied into this job's folder through CopySubmissionsToChainToJob below.
         If Msg.Source <> JobSourceType.ChainJob Then
           MsgSender.PostStatus(String.Format(My.Resources.General.StatusReceiving, Msg.Job.JobName), Msg.Job.JobID)
-          InService.DownloadSubmissions(Msg.Job, Submissions, Msg.Source, Result, MsgSender, , Msg.Command, Msg.SubmissionKeyValue, ErrorSubmissions, SubmissionListManager, Template, AllSubmissions)
+          InService.DownloadSubmissions(Msg.Job, Submissions, Msg.Source, Result, MsgSender, False, Msg.Command, Msg.SubmissionKeyValue, ErrorSubmissions, SubmissionListManager, Template, AllSubmissions)
         End If
       Catch ex As Exception
         successFlag = False
@@ -305,7 +305,7 @@ Public Class JobRun
         ' When the chain target is a whole job, every downloaded submission is copied to that
         ' job's folder now, before any export. This happens even if the download failed part
         ' way.
-        If Msg.Job.ChainToJobID <> NoGuid AndAlso Msg.Job.ChainToJobType = JobIDType.Job Then
+        If Msg.Job.ChainToJobID <> NoGuid AndAlso Msg.Job.ChainToJobType = JobType.Submission Then
           MsgSender.PostStatus(String.Format(My.Resources.General.StatusCopyingSubmissions, Msg.Job.JobName), Msg.Job.JobID)
           'save to next job input, new submission id
           'copy all exported submissions to ChainTo JobID
@@ -339,7 +339,7 @@ Public Class JobRun
       Try
         If Submission IsNot Nothing Then
           MsgSender.PostStatus(String.Format(My.Resources.General.StatusConnecting, Msg.Job.JobName), Msg.Job.JobID)
-          Cn = New OutConnectionLocal(Msg.Job, Msg.Schema, Result)
+          Cn = New OutConnectionLocal(Msg.Job, Msg.Schema, Result, Msg.Command)
         End If
       Catch ex As Exception
         successFlag = False
@@ -514,7 +514,7 @@ Public Class JobRun
       SubmissionListManager = New SubmissionListManager(Msg.Job.JobID, Msg.Job.UserName, Now)
 
       'get template text from form code
-      Dim customForm As String = DFImport.GetFormTemplate(Msg.Job, MsgSender)
+      Dim customForm As String = DFImport.GetFormTemplate(Msg.Job, MsgSender, False)
       Template = DFParser.GetTemplateFromTemplate(customForm, Msg.Job.JobID, Msg.Job.ConvertGridToTable, Msg.Job.ExpandSingleRepeats, Msg.Job.Networkfleet, Msg.Networkfleet, Msg.Job.Fleetmatics, Msg.Fleetmatics)
 
       'define grid field names and types
@@ -554,7 +554,7 @@ Public Class JobRun
             End If
             ' The row's edit and delete flags are passed so the retry repeats the same kind of
             ' operation as the original attempt.
-            InService.LoadSubmission(Msg.Job, rw1.DataPath, , , Submission, rw1.IsEdit, , , MsgSender, Result, SubmissionListManager, Template, isDelete)
+            InService.LoadSubmission(Msg.Job, rw1.DataPath, "", True, Submission, rw1.IsEdit, False, False, MsgSender, Result, SubmissionListManager, Template, isDelete)
           Catch ex As Exception
             Result.AddSubmissionError(ex, 1)
             MsgSender.PostException(ex, "Load Submission Error", Msg.Job.JobID)
@@ -629,7 +629,7 @@ Public Class JobRun
         End If
         ' The stored copy is removed only after the connection is closed, and only for rows that
         ' completed.
-        FileHelper.DeleteSubmission(Msg.Job.JobID, Msg.Errors.ErrorTable.Item(i).DataPath, True, Msg.Errors.ErrorTable.Item(i).IsEdit, , isDelete)
+        FileHelper.DeleteSubmission(Msg.Job.JobID, Msg.Errors.ErrorTable.Item(i).DataPath, True, Msg.Errors.ErrorTable.Item(i).IsEdit, False, isDelete)
         LogHelper.Log("Remove from errors " & Msg.Errors.ErrorTable.Item(i).DataPath, "Run Errors", Msg.Job.JobID, TraceEventType.Information)
         Msg.Errors.ErrorTable.Rows.RemoveAt(i)
       Else
@@ -707,7 +707,7 @@ Public Class JobRun
       SubmissionListManager = New SubmissionListManager(Msg.Job.JobID, Msg.Job.UserName, Msg.SubmissionList)
 
       'get template text from form code
-      Dim customForm As String = DFImport.GetFormTemplate(Msg.Job, MsgSender)
+      Dim customForm As String = DFImport.GetFormTemplate(Msg.Job, MsgSender, False)
       Template = DFParser.GetTemplateFromTemplate(customForm, Msg.Job.JobID, Msg.Job.ConvertGridToTable, Msg.Job.ExpandSingleRepeats, Msg.Job.Networkfleet, Msg.Networkfleet, Msg.Job.Fleetmatics, Msg.Fleetmatics)
 
       'define grid field names and types
@@ -742,7 +742,7 @@ Public Class JobRun
           If rw1("SelectColumn") Then
             Try
               MsgSender.PostStatus(String.Format(My.Resources.General.StatusExporting, Msg.Job.JobName, rw1.Id), Msg.Job.JobID)
-              InService.LoadSubmission(Msg.Job, rw1.Id, rw1.Key, False, Submission, , , True, MsgSender, Result, SubmissionListManager, Template)
+              InService.LoadSubmission(Msg.Job, rw1.Id, rw1.Key, False, Submission, False, False, True, MsgSender, Result, SubmissionListManager, Template, False)
               If Submission IsNot Nothing Then
                 If Msg.Job.Networkfleet Then
                   MsgSender.PostStatus(String.Format(My.Resources.General.StatusNetworkfleetRequesting, Msg.Job.JobName, i + 1, cnt), Msg.Job.JobID)
@@ -877,7 +877,7 @@ Public Class JobRun
         ' When the chain target is a job input, each transformed result table is saved as input
         ' for the next job under the same RecordID. Whole-job chaining is handled in
         ' RunJobDownload instead.
-        If Msg.Job.ChainToJobID <> NoGuid AndAlso Msg.Job.ChainToJobType = JobIDType.JobInput Then
+        If Msg.Job.ChainToJobID <> NoGuid AndAlso Msg.Job.ChainToJobType <> JobType.Submission Then
           'save to next job input, new submission id
           OutLocal.SaveResultToJobInput(Msg.Job.ChainToJobID, Submission.RecordID, ResultTable)
         End If
@@ -906,7 +906,7 @@ Public Class JobRun
           ' The export connection gets the chance to close before the notification is sent. The
           ' notification therefore runs after this submission's data has been handed to the
           ' connection.
-          Cn.DoConditionalClose()
+          Cn.DoConditionalClose(False)
           SendSubmissionNotification(Msg.Job, ResultTable, AttachmentTable, Result)
         Catch ex As Exception
           Result.AddSubmissionError(ex, 1)
@@ -937,7 +937,7 @@ Public Class JobRun
     If Result.SubmissionSuccess And Not IsGpsTrack Then
       'remove submission
       Try
-        InService.DeleteSubmission(Msg.Job, Submission, IsError, IsEdit, , IsDelete)
+        InService.DeleteSubmission(Msg.Job, Submission, IsError, IsEdit, False, IsDelete)
         ' Only submissions the exporter marked as actually exported are counted. A successful
         ' run that exported nothing, such as one that skipped all its rows, does not raise the
         ' count.
@@ -1142,7 +1142,7 @@ Public Class JobRun
             FileHelper.MoveInSource(Msg.Job.JobID, Result, Msg.Job.FileSystemType, Msg.Job.MoveDispatchPath, Msg.Job.MoveDispatchFileType, FileSystem)
           ElseIf Msg.Job.DeletePreviousTable Then
             MsgSender.PostStatus(String.Format(My.Resources.General.RemovingSource, Msg.Job.JobName), Msg.Job.JobID)
-            FileHelper.DeleteInSource(Msg.Job.JobID, Result, , Msg.Job.FileSystemType, FileSystem)
+            FileHelper.DeleteInSource(Msg.Job.JobID, Result, False, Msg.Job.FileSystemType, FileSystem)
           End If
       End Select
     Catch ex As Exception
@@ -1254,7 +1254,7 @@ Public Class JobRun
       If ResultTable.Rows.Count > i Then
         MsgSender.PostStatus(String.Format(My.Resources.General.StatusTransforming, Msg.Job.JobName), Msg.Job.JobID)
         SourceRow = ResultTable.Rows(i)
-        Dim Template As DFTemplate = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender), Msg.Job.JobID)
+        Dim Template As DFTemplate = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender, False), Msg.Job.JobID, False, False, False, Nothing, False, Nothing)
         ' The last argument is True for non-flat jobs.
         NewResult = DispatchHelper.GetResultsTable(SchemaDS, Template, Not isFlat)
         NewResult.Clone()
@@ -1389,7 +1389,7 @@ Cleanup:
         ' dispatch loop is skipped and only the NoRecords message is reported.
         If ResultTable.Rows.Count > Num Then
           SourceRow = ResultTable.Rows.Item(Num)
-          Dim Template As DFTemplate = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender), Msg.Job.JobID)
+          Dim Template As DFTemplate = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender, False), Msg.Job.JobID, False, False, False, Nothing, False, Nothing)
           NewResult = DispatchHelper.GetResultsTable(SchemaDS, Template, Not isFlat)
         Else
           Result.AddMessage(My.Resources.General.NoRecords)
@@ -1453,7 +1453,7 @@ Cleanup:
           ' the same two settings in the opposite order.
           If Msg.Job.DeletePreviousTable Then
             MsgSender.PostStatus(String.Format(My.Resources.General.RemovingSource, Msg.Job.JobName), Msg.Job.JobID)
-            FileHelper.DeleteInSource(Msg.Job.JobID, Result, , Msg.Job.FileSystemType, DispatchCn)
+            FileHelper.DeleteInSource(Msg.Job.JobID, Result, False, Msg.Job.FileSystemType, DispatchCn)
           ElseIf Msg.Job.MoveDispatchPath <> "" Then
             MsgSender.PostStatus(String.Format(My.Resources.General.MovingSource, Msg.Job.JobName), Msg.Job.JobID)
             FileHelper.MoveInSource(Msg.Job.JobID, Result, Msg.Job.FileSystemType, Msg.Job.MoveDispatchPath, Msg.Job.MoveDispatchFileType, DispatchCn)
@@ -1584,7 +1584,7 @@ Cleanup:
           End Try
           If DispatchRow IsNot Nothing Then
             Result.NewSubmission(rw1.DataPath, 0)
-            Dim Template As DFTemplate = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender), Msg.Job.JobID)
+            Dim Template As DFTemplate = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender, False), Msg.Job.JobID, False, False, False, Nothing, False, Nothing)
             ResultTable = DispatchHelper.GetResultsTable(SchemaDS, Template, Not isFlat)
             Dim PreviousError As Exception
 
@@ -1769,7 +1769,7 @@ Cleanup:
         MsgSender.PostStatus(String.Format(My.Resources.General.StatusReceiving, Msg.Job.JobName), Msg.Job.JobID)
         ' A download failure is recorded but does not stop the run. Tracks already stored
         ' locally are still loaded and exported.
-        InService.DownloadTracks(Msg.Job, , Msg.Device, MsgSender, True, Result)
+        InService.DownloadTracks(Msg.Job, Nothing, Msg.Device, MsgSender, True, Result)
       Catch ex As Exception
         Result.AddGeneralError(ex)
         MsgSender.PostException(ex, "Receive Data Error", Msg.Job.JobID)
@@ -1800,7 +1800,7 @@ Cleanup:
         ' is skipped.
         If Submissions IsNot Nothing Then
           MsgSender.PostStatus(String.Format(My.Resources.General.StatusConnecting, Msg.Job.JobName), Msg.Job.JobID)
-          Cn = New OutConnectionLocal(Msg.Job, Msg.Schema, Result)
+          Cn = New OutConnectionLocal(Msg.Job, Msg.Schema, Result, Msg.Command)
         End If
       Catch ex As Exception
         successFlag = False
@@ -2211,7 +2211,7 @@ Cleanup:
       ' IDs send nothing.
       Select Case Job.SMSProviderID
         Case 0
-          MsgSender.PostStatus(My.Resources.General.ClickatellSending, Job.JobID, False)
+          MsgSender.PostStatus(My.Resources.General.ClickatellSending, Job.JobID, False, False)
           OutClickatell.SendSMS(Job.JobID, MergeTo, MergeMsg)
         Case 1
           'check if an email connection is configured
@@ -2234,7 +2234,7 @@ Cleanup:
               SendNotificationMsg = New Utilities.SendNotificationMessage(Job.JobID, .EmailServer, .EmailPort, .EmailUsername, New Utilities.Encryption().Decrypt(.EmailPassword), .EmailFrom, MergeTo, MergeFrom, MergeMsg, .EmailSSL, False, Job.EmailMergeAttach, Result)
             End With
           End If
-          MsgSender.PostStatus(My.Resources.EmailSettings.MessageSending, Job.JobID, False)
+          MsgSender.PostStatus(My.Resources.EmailSettings.MessageSending, Job.JobID, False, False)
           MailHelper.SendSMTPEmail(SendNotificationMsg)
       End Select
     End If

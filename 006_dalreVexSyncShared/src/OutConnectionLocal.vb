@@ -24,7 +24,7 @@ Imports dalreVex.Sync.Shared.ConnectionLanraZo
 Imports System.Data.Odbc
 Imports Novacode
 Imports dalreVex.Sync.Shared.ConnectionDravario
-Imports dalreVex.Sync.Shared.SharePointRest.OutSP
+Imports dalreVex.Sync.Shared.OutSP
 Imports dalreVex.Sync.Shared.Service_CEO.ConnectionServiceCEO
 Imports dalreVex.Sync.Interfaces
 
@@ -387,7 +387,7 @@ Public Class OutConnectionLocal
                     If Vars.Inst.License.Features.HasFlag(Features.Excel) Then
                         _TargetPath = BackupAndGetPath(_Job, _ExportFileSystemClient, _ExportPath, _ExportFile)
                         OpenXlsxConnection(_Job, _XlsxPackageCn, _XlsxSheetCn, _TargetPath, _TableName, _ResultTable, _NextRow, _LocalPath, _ExportFileSystemClient)
-                        _Result.AddMessage(_TargetPath)
+                        _Result.AddTargetFilePath(_TargetPath)
                         _Result.SetTargetFileSystemType(_Job.FileSystemType)
                     Else
                         Throw New ApplicationException(String.Format(My.Resources.General.ErrorLicenseFeature, Lan.[Shared].GetString(My.Resources.General.FeatureExcelKey)))

@@ -157,8 +157,7 @@ Public Class OutEN
     Return AttachmentResource
   End Function
   Private Shared Function GetMimeType(ByVal FileName As String) As String
-    Dim FileType As String = Path.GetExtension(FileName)
-    ' The match is case-sensitive, so ".JPG" falls through to the exception.
+    Dim FileType As String = Path.GetExtension(FileName).ToLower
     Select Case FileType
       Case ".jpg"
         Return "image/jpeg"
@@ -169,7 +168,7 @@ Public Class OutEN
       Case ".gif"
         Return "image/gif"
       Case ".wav"
-        Return "image/wav"
+        Return "audio/wav"
       Case ".m4a"
         Return "audio/mpeg"
       Case ".mpeg"

@@ -57,9 +57,9 @@ Partial Public Class OutLocal
                         Ret = Cn.ProcessEstimate(dt)
                     Case Model.SharedConstants.ExportType.QBOSalesReceipt
                         Ret = Cn.ProcessSalesReceipt(dt)
-                    Case Model.SharedConstants.ExportType.QBOCustomer
+                    Case Model.SharedConstants.ExportType.QOCustomer
                         Ret = Cn.ProcessCustomer(dt)
-                    Case Model.SharedConstants.ExportType.QBOVendor
+                    Case Model.SharedConstants.ExportType.QOVendor
                         Ret = Cn.ProcessVendor(dt)
                     Case Model.SharedConstants.ExportType.QBOPurchaseOrder
                         Ret = Cn.ProcessPurchaseOrder(dt)

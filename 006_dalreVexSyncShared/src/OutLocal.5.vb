@@ -470,7 +470,7 @@ Partial Public Class OutLocal
 #Region "Local Sql"
 
 #Region "Oracle"
-    Public Shared Sub OracleExecute(ByVal cn As Oracle.DataAccess.Client.OracleConnection, ByVal SqlStatement As String, ByVal dr As DataRow, ByRef Job As JobDataSet.JobRow, ByVal AttemptNumber As Integer, ByVal Result As JobResult, ByVal IsEdit As Boolean)
+    Public Shared Sub OracleExecute(ByVal cn As Oracle.DataAccess.Client.OracleConnection, ByVal SqlStatement As String, ByVal dr As DataRow, ByRef Job As JobDataSet.JobRow, Optional ByVal AttemptNumber As Integer = 0, Optional ByVal Result As JobResult = Nothing, Optional ByVal IsEdit As Boolean = False)
         ' An empty statement means there is nothing to run; the log line is written only in
         ' debug mode.
         If SqlStatement = "" Then
@@ -513,7 +513,7 @@ Partial Public Class OutLocal
 #End Region
 
 #Region "ODBC"
-    Public Shared Sub OdbcExecute(ByVal cn As System.Data.Odbc.OdbcConnection, ByVal SqlStatement As String, ByVal dr As DataRow, ByRef Job As JobDataSet.JobRow, ByVal AttemptNumber As Integer, ByVal Result As JobResult, ByVal IsEdit As Boolean)
+    Public Shared Sub OdbcExecute(ByVal cn As System.Data.Odbc.OdbcConnection, ByVal SqlStatement As String, ByVal dr As DataRow, ByRef Job As JobDataSet.JobRow, Optional ByVal AttemptNumber As Integer = 0, Optional ByVal Result As JobResult = Nothing, Optional ByVal IsEdit As Boolean = False)
         If SqlStatement = "" Then
             If Vars.Inst.Debug Then LogHelper.Log("No SQL statement received.", "ODBC Excecute", Job.JobID, TraceEventType.Information)
             Exit Sub

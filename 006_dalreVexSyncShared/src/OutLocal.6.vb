@@ -47,7 +47,7 @@ Partial Public Class OutLocal
             If Vars.Inst.Debug Then LogHelper.Log("No SQL statement received.", "MySql Excecute", Job.JobID, TraceEventType.Information)
         End If
     End Sub
-    Public Shared Sub AseExecute(cn As AseConnection, SqlStatement As String, dr As DataRow, ByRef Job As JobRow, AttemptNumber As Integer, Result As JobResult, IsEdit As Boolean)
+    Public Shared Sub AseExecute(cn As AseConnection, SqlStatement As String, dr As DataRow, ByRef Job As JobRow, Optional AttemptNumber As Integer = 0, Optional Result As JobResult = Nothing, Optional IsEdit As Boolean = False)
         Dim dc As AseCommand
         If SqlStatement <> "" Then
             For Each statement As String In SqlHelper.SplitStatement(SqlStatement, ";"c, "'"c)
@@ -193,9 +193,9 @@ Partial Public Class OutLocal
                                     cn As OracleConnection,
                                     TableName As String,
                                     NameColumns As Boolean,
-                                    AttemptNumber As Integer,
-                                    ExportNulls As Boolean,
-                                    JobID As Guid)
+                                    Optional AttemptNumber As Integer = 0,
+                                    Optional ExportNulls As Boolean = False,
+                                    Optional JobID As Guid = Nothing)
         Dim sql As String = "INSERT INTO " & TableName & " ("
         Dim sqlParams As String = "VALUES ("
         Dim OPENSQUARE As String = Chr(34)
@@ -319,9 +319,9 @@ Partial Public Class OutLocal
                                   cn As AseConnection,
                                   TableName As String,
                                   NameColumns As Boolean,
-                                  AttemptNumber As Integer,
-                                  ExportNulls As Boolean,
-                                  JobID As Guid)
+                                  Optional AttemptNumber As Integer = 0,
+                                  Optional ExportNulls As Boolean = False,
+                                  Optional JobID As Guid = Nothing)
         Dim sql As String = "insert " & TableName & " ("
         Dim sqlParams As String = "values ("
         Dim OPENSQUARE As String = "["

@@ -48,6 +48,15 @@ Public Class SchemaHelper
         textnounderscore = 10
         datetype = 11
         timetype = 12
+        wholenumber = int
+        decimalnumber = float
+        bool = bit
+        datetext = datetype
+        datetime = dateandtimelocal
+        varbinary = attachment
+        lvarbinary = attachment
+        image = attachment
+        DateTimeNull = dateandtime
     End Enum
 
     ''' <summary>

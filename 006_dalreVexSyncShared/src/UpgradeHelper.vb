@@ -65,7 +65,7 @@ Public Class UpgradeHelper
             End If
             If Version < New Version(1, 10, 0) And V >= New Version(1, 10, 0) Then
                 Try
-                    Dim J As Utilities.JobMessage = JobHelper.LoadJob(New Utilities.JobIDMessage(JobID, Nothing), Nothing)
+                    Dim J As Utilities.JobMessage = JobHelper.LoadJob(New Utilities.JobIDMessage(JobID, Nothing), Nothing, JobCommandType.Load)
                     ' Only data-capture jobs with flat data get their tokens remapped. For every
                     ' other job the schema rows stay as they are, although DoSave is still set
                     ' below.
@@ -89,7 +89,7 @@ Public Class UpgradeHelper
                                 ' The sample lists each repeating group once per repeat, with the
                                 ' copies side by side. Consecutive top-level entries with the same
                                 ' name are therefore the repeats of one group.
-                                Dim S As Version192.Submission = Version192.GetSubmissionFromFormTemplate(FT, J.Job.JobID)
+                                Dim S As Submission = Version192.GetSubmissionFromFormTemplate(FT, J.Job.JobID)
                                 Dim GroupRecordNumber As Integer = 1
                                 Dim RecordNumber As Integer = 1
                                 Dim LastGroupName As String = ""

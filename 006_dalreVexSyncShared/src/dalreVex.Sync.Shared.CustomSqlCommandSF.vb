@@ -114,7 +114,7 @@ Public Class CustomSqlCommandSF
                         If Vars.Inst.Debug Then LogHelper.Log(objs.ToString(), "update", Nothing, TraceEventType.Information)
                         res = Connection.SFBinding.update(objs.GetSObjectArray())
                     Else
-                        LogHelper.Log("No records updated: " & Me.ToString, "SF UPDATE", Me._Job.JobID, TraceEventType.Information)
+                        LogHelper.Log("No records updated: " & Me.ToString, "SF UPDATE", Me.JobID, TraceEventType.Information)
                     End If
                 Case CustomSqlCommand.CommandType.UpsertType
                     If foundwhere Then
@@ -123,7 +123,7 @@ Public Class CustomSqlCommandSF
                         ' existing records.
                         resUp = Connection.SFBinding.upsert(Me.KeyField.Name, objs.GetSObjectArray())
                     Else
-                        LogHelper.Log("No records updated: " & Me.ToString, "SF UPSERT", Me._Job.JobID, TraceEventType.Information)
+                        LogHelper.Log("No records updated: " & Me.ToString, "SF UPSERT", Me.JobID, TraceEventType.Information)
                     End If
             End Select
 
@@ -176,7 +176,7 @@ Public Class CustomSqlCommandSF
                 Throw New ApplicationException(errs)
             End If
         Else
-            LogHelper.Log("Statement not executed: " & Me.ToString, "SF Statement", Me._Job.JobID, TraceEventType.Information)
+            LogHelper.Log("Statement not executed: " & Me.ToString, "SF Statement", Me.JobID, TraceEventType.Information)
         End If
 
         Return i
@@ -360,7 +360,7 @@ Public Class CustomSqlCommandSF
                 c = New List(Of String)
 
                 For i As Integer = 0 To len - 1
-                    SetColumns(qr.records(i), xs, Me._Job.JobID, dt, c)
+                    SetColumns(qr.records(i), xs, Me.JobID, dt, c)
                 Next
                 '' Remove extraenous tables
                 For Each t As String In c
@@ -377,7 +377,7 @@ Public Class CustomSqlCommandSF
                         ' EndJobs stops adding rows from the current page.
                         If Vars.Inst.EndJobs Then Exit For
                         Dim dr As DataRow = dt.NewRow
-                        PopulateRow(qr.records(i), xs, Me._Job.JobID, dr)
+                        PopulateRow(qr.records(i), xs, Me.JobID, dr)
                         dt.Rows.Add(dr)
                     Next
                     If qr.done Then
@@ -403,7 +403,7 @@ Public Class CustomSqlCommandSF
         Dim dt As DataTable = ExecuteQuery()
         If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
             ' Column 0 of the first row; Nothing when there are no rows.
-            Return dt(0)(0)
+            Return dt.Rows(0)(0)
         Else
             Return Nothing
         End If

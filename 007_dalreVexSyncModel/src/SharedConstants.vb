@@ -874,8 +874,6 @@ Partial Public Class SharedConstants
         ValidOAuth
         UpdateSchema
         ViewSubmissionMaps
-        Place
-        Export
         GpsChange
         ArchiveAll
         ArchiveSelected
@@ -884,8 +882,6 @@ Partial Public Class SharedConstants
         Restart_Job
         PopulateSchema
         Add
-        PrepareSync
-        Saved
         Execute = Run
         ExecuteSubmissionList = RunList
         Start = Run
@@ -917,6 +913,10 @@ Partial Public Class SharedConstants
         Devices = LoadDevices
         PreviewTable = Preview
         Snapshot = ViewSnapshot
+        Place = Save
+        Saved = Save
+        PrepareSync = Run
+        Export = RunOne
     End Enum
 
     Public Enum JobIDCommandType

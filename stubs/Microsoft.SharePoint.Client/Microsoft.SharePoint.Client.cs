@@ -177,12 +177,20 @@ namespace Microsoft.SharePoint.Client
         /// <summary>The list with that title; using a missing one fails at ExecuteQuery.</summary>
         public List GetByTitle(string title) { return new List(Context, title); }
 
+        /// <summary>The list whose _list.xml has that Id; a missing one fails at ExecuteQuery.</summary>
+        public List GetById(Guid id)
+        {
+            var dir = Directory.GetDirectories(Context.Dir).FirstOrDefault(d => System.IO.File.Exists(Path.Combine(d, List.MetaFile))
+                && (string)XDocument.Load(Path.Combine(d, List.MetaFile)).Root.Attribute("Id") == id.ToString("D"));
+            return new List(Context, dir != null ? Path.GetFileName(dir) : id.ToString("D"));
+        }
+
         public List Add(ListCreationInformation parameters)
         {
             var list = new List(Context, parameters.Title);
             if (list.Exists) throw new ServerException("A list, survey, discussion board, or document library with the specified title already exists in this Web site.", "Microsoft.SharePoint.SPException");
             Directory.CreateDirectory(list.Dir);
-            new XDocument(new XElement("List", new XAttribute("Title", parameters.Title), new XAttribute("TemplateType", parameters.TemplateType == 0 ? 100 : parameters.TemplateType), new XAttribute("NextId", 1),
+            new XDocument(new XElement("List", new XAttribute("Title", parameters.Title), new XAttribute("Id", Guid.NewGuid().ToString("D")), new XAttribute("TemplateType", parameters.TemplateType == 0 ? 100 : parameters.TemplateType), new XAttribute("NextId", 1),
                 new XElement("Field", new XAttribute("DisplayName", "Title"), new XAttribute("Name", "Title"), new XAttribute("Type", "Text")))).Save(list.MetaPath);
             return list;
         }

@@ -46,6 +46,15 @@ Namespace My
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://login.microsoftonline.com/extSTS.srf")>  _
+        Public ReadOnly Property ClaimsSTS() As String
+            Get
+                Return CType(Me("ClaimsSTS"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
          Global.System.Configuration.DefaultSettingValueAttribute("https://wss.example/wss")>  _
         Public ReadOnly Property dalreVex_Sync_Shared_DalreVexService_FormServiceService() As String

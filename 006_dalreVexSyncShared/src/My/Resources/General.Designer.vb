@@ -790,6 +790,30 @@ Namespace My.Resources
             End Get
         End Property
 
+        Public Shared ReadOnly Property MySqlError() As String
+            Get
+                Return ResourceManager.GetString("MySqlError", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property AseError() As String
+            Get
+                Return ResourceManager.GetString("AseError", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property SalesforceError() As String
+            Get
+                Return ResourceManager.GetString("SalesforceError", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property MethodError() As String
+            Get
+                Return ResourceManager.GetString("MethodError", resourceCulture)
+            End Get
+        End Property
+
         Public Shared ReadOnly Property OracleError() As String
             Get
                 Return ResourceManager.GetString("OracleError", resourceCulture)
