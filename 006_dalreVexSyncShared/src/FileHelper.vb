@@ -55,7 +55,7 @@ Public Class FileHelper
     Public Shared Function GetPreviousVersionPaths(CurrentVersionPath As String) As List(Of String)
 
         Dim dir As New System.IO.DirectoryInfo(CurrentVersionPath)
-        Dim currentVersion = New Version(dir.Name)
+        Dim currentVersion As Version = Nothing : Version.TryParse(dir.Name, currentVersion)
         Dim previousVersions = New List(Of Version)
         Dim previousVersionDirs = New List(Of String)
 
