@@ -67,6 +67,15 @@ Public Class ConnectionSP
         SPWindows = 1
         SPForms = 2
         SPAccessToken = 3
+        Claims = SPClaims
+        Windows = SPWindows
+        Forms = SPForms
+        AzureAccessToken = SPAccessToken
+        AppOnly = SPAccessToken
+        SharePointClaims = SPClaims
+        SharePointWindows = SPWindows
+        SharePointFormsBased = SPForms
+        SharePointAccessToken = SPAccessToken
     End Enum
 
 End Class

@@ -24,6 +24,31 @@ Public Class HelpHelper
 		SubmissionsSubmissions
 		OptionsProxy
 		OptionsCalculations
+		Blank = Main
+		EmailSettings = Notifications
+		LicenseForm = License
+		SettingsJobs = Schedule
+		SettingsProxy = OptionsProxy
+		JobSettings = SubmissionsSettings
+		JobFields = SubmissionsFormat
+		JobAttachments = SubmissionsAttachment
+		JobFilters = SubmissionsFilter
+		JobSubmissions = SubmissionsSubmissions
+		JobSchedule = Schedule
+		JobErrors = SubmissionsError
+		JobLogs = Log
+		Job = LookupSettings
+		JobPaths = Log
+		QueryFromImportFile = LookupSettings
+		ViewData = Main
+		ScheduledJobManageSetupDialog = Schedule
+		Job_Settings_Dialog_Cloud = SubmissionsSettings
+		Job_Settings_Dialog_Email = SubmissionsSettings
+		Job_Settings_Dialog_QuickBooks = SubmissionsSettings
+		Job_Settings_Dialog_FTP = SubmissionsSettings
+		ExportForm = SubmissionsSettings
+		SyncForm = LookupSettings
+		ManualForm = DispatchSettings
     End Enum
 
     ''' <summary>
