@@ -1814,7 +1814,7 @@ Cleanup:
       While Submissions IsNot Nothing
         ' The demo limit is only tested once per track file. Every track in the current file is
         ' exported before the limit can stop the loop, so Num can pass 2.
-        If Not Vars.Inst.License.Valid AndAlso ((Num = 2) Or Msg.Job.RunCount > 10) Then
+        If Not Vars.Inst.License.Valid AndAlso ((Num >= 2) Or Msg.Job.RunCount > 10) Then
           Result.MarkAsDemoExceeded()
           Exit While
         End If

@@ -852,7 +852,6 @@ Partial Public Class SharedConstants
         DownloadBackground
         DownloadReportTemplate
         None
-        GetAllData
         GetNewData
         GetAllDataSinceDate
         GetAllDataBySubmissionKey
@@ -917,6 +916,7 @@ Partial Public Class SharedConstants
         Saved = Save
         PrepareSync = Run
         Export = RunOne
+        GetAllData = Run
     End Enum
 
     Public Enum JobIDCommandType
