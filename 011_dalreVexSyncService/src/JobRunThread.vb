@@ -74,7 +74,8 @@ Public Class JobRunThread
                 JobInfo = JobHelper.GetMessageFromContract(Msg.JobContract)
             Else
                 Dim JobIDInfo As New JobIDMessage(SharedConstants.JobIDCommandType.None, Msg.JobID, Msg.Source)
-                JobInfo = JobHelper.LoadJob(JobIDInfo, JobRepository.Instance.Jobs, Msg.Command)
+                ' A run by ID (Load from the UI, None from the scheduler and folder monitor) is a Run.
+                JobInfo = JobHelper.LoadJob(JobIDInfo, JobRepository.Instance.Jobs, If(Msg.Command = SharedConstants.JobCommandType.None OrElse Msg.Command = SharedConstants.JobCommandType.Load, SharedConstants.JobCommandType.Run, Msg.Command))
             End If
             ' Passes the token so a running job can see a later CancelJob.
             JobInfo.CancelToken = Msg.CancelToken
@@ -94,7 +95,7 @@ Public Class JobRunThread
     ''' </summary>
     Private Sub ProcessJob(ByVal Msg As JobMessage)
         Select Case Msg.Command
-            Case CommandType.None
+            Case CommandType.None, SharedConstants.JobCommandType.RunOne, SharedConstants.JobCommandType.RunVisible
                 Select Case Msg.Job.JobType
                     Case 0 'download
                         JobRun.RunJobDownload(Msg)
@@ -134,7 +135,7 @@ Public Class JobRunThread
                 End Select
             ' The paging commands fetch submissions and post the result back whatever the job
             ' type.
-            Case CommandType.GetAdditionalPage, CommandType.GetNewPage, CommandType.GetPrevPage
+            Case CommandType.GetAdditionalPage, CommandType.GetNewPage, CommandType.GetPrevPage, SharedConstants.JobCommandType.ViewSubmission, SharedConstants.JobCommandType.ViewSubmissionWhere, SharedConstants.JobCommandType.ViewSubmissionMaps
                 JobHelper.DownloadSubmissions(Msg, MsgSender, New JobResult(Msg.Job.JobID, Msg.Job.JobType, Vars.Inst.Debug), Nothing)
                 MsgSender.PostJob(Msg)
             Case CommandType.ApproveSet, CommandType.ApproveDelete

@@ -5,7 +5,7 @@ Imports dalreVex.Sync.Utilities
 ''' </summary>
 Public Class LogHelper
 #Region "Overloads - Logging"
-    Public Overloads Shared Sub Log(ByVal ex As Exception, ByVal Title As String, ByVal JobID As Guid)
+    Public Overloads Shared Sub Log(ByVal ex As Exception, ByVal Title As String, Optional ByVal JobID As Guid = Nothing)
         Try
             ' TryAdd without a timeout returns False at once when the queue is full, so the entry
             ' is written directly instead of blocking.
@@ -17,7 +17,7 @@ Public Class LogHelper
         End Try
     End Sub
 
-    Public Overloads Shared Sub Log(ByVal Message As String, ByVal Title As String, ByVal JobID As Guid, Optional ByVal Severity As TraceEventType = TraceEventType.Information)
+    Public Overloads Shared Sub Log(ByVal Message As String, ByVal Title As String, Optional ByVal JobID As Guid = Nothing, Optional ByVal Severity As TraceEventType = TraceEventType.Information)
         Try
             If Not ThreadCollections.Instance.LogQueue.TryAdd(New LogQueueMessage(Message, Title, JobID, Severity)) Then
                 Global.dalreVex.Sync.Utilities.Log.Instance.Log(Message, Title, JobID, Severity, False)

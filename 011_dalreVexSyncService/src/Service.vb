@@ -29,6 +29,7 @@ Public Class Service
     Dim utilityThread As Thread
     Dim scheduleThread As Thread
     Dim backgroundThread As Thread
+    Private Shared ReadOnly StopWait As TimeSpan = TimeSpan.FromSeconds(30)
     Public Sub New()
         MyBase.New()
         Call InitializeComponent()
@@ -136,6 +137,7 @@ Public Class Service
 
             'COMMENT: Get the service name and set the title for logging
             Vars.Inst.ServiceName = GetServiceName()
+            Vars.Inst.InstanceType = InstanceType.Service
             ' The log is initialised before settings, licence and threads, so later failures in
             ' this method can be logged.
             Log.Instance.InitializeLog(Vars.Inst.ServiceName, True)
@@ -188,6 +190,7 @@ Public Class Service
             scheduleThread.CurrentUICulture = New Globalization.CultureInfo(Vars.Inst.Vals.Language)
             scheduleThread.Start()
 
+            ThreadCollections.AddWcfMessage(New WcfQueueMessage With {.MessageType = WcfQueueMessage.MessageTypeID.ServiceStarted})
             'COMMENT: Start the job scheduler
             If Vars.Inst.Vals.RunTimer Then ThreadCollections.AddScheduleMessage(ScheduleQueueMessage.Type.StartJobSchedule)
         Catch ex As Exception
@@ -259,26 +262,27 @@ Public Class Service
                 Log.Instance.Log(ex, "StopWcf", Nothing)
             End Try
 
-            ' Join has no timeout, so stop waits as long as a worker takes. WCF is joined after
-            ' the other workers, so status messages they post while finishing can still be read.
+            ' Each Join waits at most StopWait, so a worker that does not finish cannot hang the
+            ' stop. WCF is joined after the other workers, so status messages they post while
+            ' finishing can still be read.
             If stopScheduler AndAlso scheduleThread IsNot Nothing AndAlso scheduleThread.IsAlive Then
-                Call scheduleThread.Join()
+                Call scheduleThread.Join(StopWait)
             End If
 
             If stopUtility AndAlso utilityThread IsNot Nothing AndAlso utilityThread.IsAlive Then
-                Call utilityThread.Join()
+                Call utilityThread.Join(StopWait)
             End If
 
             If stopJobQueue AndAlso jobRunThread IsNot Nothing AndAlso jobRunThread.IsAlive Then
-                Call jobRunThread.Join()
+                Call jobRunThread.Join(StopWait)
             End If
 
             If stopBackground AndAlso backgroundThread IsNot Nothing AndAlso backgroundThread.IsAlive Then
-                Call backgroundThread.Join()
+                Call backgroundThread.Join(StopWait)
             End If
 
             If stopWcf AndAlso wcfThread IsNot Nothing AndAlso wcfThread.IsAlive Then
-                Call wcfThread.Join()
+                Call wcfThread.Join(StopWait)
             End If
 
             ' The log token is cancelled only after every other worker has been joined, so their
@@ -291,7 +295,7 @@ Public Class Service
                 Log.Instance.Log(ex, "StopLog", Nothing)
             End Try
             If stopLog AndAlso logThread IsNot Nothing AndAlso logThread.IsAlive Then
-                Call logThread.Join()
+                Call logThread.Join(StopWait)
             End If
 
         Catch ex As Exception

@@ -102,7 +102,7 @@ Public Class UtilityThread
                 Log.Instance.CleanUpLogFiles(Vars.Inst.Vals.LogDaysToKeep)
             Case UtilityQueueMessage.Type.CompactDatabase
                 Try
-                    Db.Instance(Vars.Inst.ConfigDatabase).Compact()
+                    Couchbase.Db.Instance(Vars.Inst.ConfigDatabase).Compact()
                 Catch ex As Exception
                     LogHelper.Log(ex, title & " Compact Db", Nothing)
                 End Try

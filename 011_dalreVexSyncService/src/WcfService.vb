@@ -142,7 +142,7 @@ Public Class WcfService
     End Sub
 
     'The service is starting
-    Public Sub ServiceStarting() Implements IWcfService.ServiceStarting
+    Public Sub ServiceStarting()
         'In order to push any message to a client, we use clientRegistry collection and call the method of every client one by one similar to a enumerator.
         'We can also distinguish a kind of client and can push to particular type of client by searching the clientRegistry penetrating the key-pair values or through Linq.
         For Each kvp As KeyValuePair(Of String, IWcfServiceCallback) In clientRegistry
@@ -158,7 +158,7 @@ Public Class WcfService
     End Sub
 
     'The service has started
-    Public Sub ServiceStarted() Implements IWcfService.ServiceStarted
+    Public Sub ServiceStarted()
         'In order to push any message to a client, we use clientRegistry collection and call the method of every client one by one similar to a enumerator.
         'We can also distinguish a kind of client and can push to particular type of client by searching the clientRegistry penetrating the key-pair values or through Linq.
         For Each kvp As KeyValuePair(Of String, IWcfServiceCallback) In clientRegistry
@@ -172,7 +172,7 @@ Public Class WcfService
     End Sub
 
     'The service is stopping
-    Public Sub ServiceStopping() Implements IWcfService.ServiceStopping
+    Public Sub ServiceStopping()
         'In order to push any message to a client, we use clientRegistry collection and call the method of every client one by one similar to a enumerator.
         'We can also distinguish a kind of client and can push to particular type of client by searching the clientRegistry penetrating the key-pair values or through Linq.
         For Each kvp As KeyValuePair(Of String, IWcfServiceCallback) In clientRegistry
@@ -186,7 +186,7 @@ Public Class WcfService
     End Sub
 
     'The service has stopped
-    Public Sub ServiceStopped() Implements IWcfService.ServiceStopped
+    Public Sub ServiceStopped()
         'In order to push any message to a client, we use clientRegistry collection and call the method of every client one by one similar to a enumerator.
         'We can also distinguish a kind of client and can push to particular type of client by searching the clientRegistry penetrating the key-pair values or through Linq.
         For Each kvp As KeyValuePair(Of String, IWcfServiceCallback) In clientRegistry
@@ -200,7 +200,7 @@ Public Class WcfService
     End Sub
 
     'A status is sent from a job
-    Public Sub StatusReported(JobID As Guid, SessionId As String, Status As String) Implements IWcfService.StatusReported
+    Public Sub StatusReported(JobID As Guid, SessionId As String, Status As String)
         ' An empty session id broadcasts to every client. Otherwise only that session is
         ' called, and nothing happens if it is no longer registered.
         If SessionId = "" Then
@@ -224,7 +224,7 @@ Public Class WcfService
     End Sub
 
     'Result has been reported 
-    Public Sub ResultReported(JobID As Guid, SessionId As String, Result As String) Implements IWcfService.ResultReported
+    Public Sub ResultReported(JobID As Guid, SessionId As String, Result As String)
         If SessionId = "" Then
             For Each kvp As KeyValuePair(Of String, IWcfServiceCallback) In clientRegistry
                 Try
@@ -246,7 +246,7 @@ Public Class WcfService
     End Sub
 
     'Exception has been reported
-    Public Sub ExceptionReported(JobID As Guid, SessionId As String, Exception As Exception) Implements IWcfService.ExceptionReported
+    Public Sub ExceptionReported(JobID As Guid, SessionId As String, Exception As Exception)
         If SessionId = "" Then
             For Each kvp As KeyValuePair(Of String, IWcfServiceCallback) In clientRegistry
                 Try
@@ -268,7 +268,7 @@ Public Class WcfService
     End Sub
 
     'A job has started
-    Public Sub JobStarted(JobID As Guid) Implements IWcfService.JobStarted
+    Public Sub JobStarted(JobID As Guid)
         'In order to push any message to a client, we use clientRegistry collection and call the method of every client one by one similar to a enumerator.
         'We can also distinguish a kind of client and can push to particular type of client by searching the clientRegistry penetrating the key-pair values or through Linq.
         For Each kvp As KeyValuePair(Of String, IWcfServiceCallback) In clientRegistry
@@ -282,7 +282,7 @@ Public Class WcfService
     End Sub
 
     'A job has completed
-    Public Sub JobCompleted(JobID As Guid) Implements IWcfService.JobCompleted
+    Public Sub JobCompleted(JobID As Guid)
         'In order to push any message to a client, we use clientRegistry collection and call the method of every client one by one similar to a enumerator.
         'We can also distinguish a kind of client and can push to particular type of client by searching the clientRegistry penetrating the key-pair values or through Linq.
         For Each kvp As KeyValuePair(Of String, IWcfServiceCallback) In clientRegistry
@@ -297,7 +297,7 @@ Public Class WcfService
     End Sub
 
     'A job has been updated
-    Public Sub JobUpdated(JobID As Guid, SessionId As String, Message As JobContract) Implements IWcfService.JobUpdated
+    Public Sub JobUpdated(JobID As Guid, SessionId As String, Message As JobContract)
         ' Same routing as StatusReported: an empty session id broadcasts, otherwise only that
         ' session receives the update.
         If SessionId = "" Then
@@ -321,7 +321,7 @@ Public Class WcfService
     End Sub
 
     'A setting was changed by the service.
-    Public Sub SettingsChangedInService(Settings As SettingsDataSet) Implements IWcfService.SettingsChangedInService
+    Public Sub SettingsChangedInService(Settings As SettingsDataSet)
         For Each kvp As KeyValuePair(Of String, IWcfServiceCallback) In clientRegistry
             Try
                 kvp.Value.SettingsChangedInService(DateTime.UtcNow, Settings)
@@ -333,7 +333,7 @@ Public Class WcfService
     End Sub
 
     'The license changed in the service
-    Public Sub LicenseChangedInService() Implements IWcfService.LicenseChangedInService
+    Public Sub LicenseChangedInService()
         For Each kvp As KeyValuePair(Of String, IWcfServiceCallback) In clientRegistry
             Try
                 kvp.Value.LicenseChangedInService(DateTime.UtcNow)
@@ -345,7 +345,7 @@ Public Class WcfService
     End Sub
 
     'A new version of the product is available
-    Public Sub AvailableVersionChanged(Message As String, Link As String) Implements IWcfService.AvailableVersionChanged
+    Public Sub AvailableVersionChanged(Message As String, Link As String)
         For Each kvp As KeyValuePair(Of String, IWcfServiceCallback) In clientRegistry
             Try
                 kvp.Value.AvailableVersionChanged(DateTime.UtcNow, Message, Link)
@@ -357,7 +357,7 @@ Public Class WcfService
     End Sub
 
     'A job list has been updated
-    Public Sub JobListUpdated(Optional JobList As JobListDataSet = Nothing) Implements IWcfService.JobListUpdated
+    Public Sub JobListUpdated(Optional JobList As JobListDataSet = Nothing)
         ' With no clients the job list is not built at all.
         If clientRegistry.Count > 0 Then
             ' Sends at most once per second, and a call inside that window is dropped, not
@@ -385,7 +385,7 @@ Public Class WcfService
     End Sub
 
     'A log has been updated
-    Public Sub LogListUpdated(Optional LogList As LogDataSet = Nothing) Implements IWcfService.LogListUpdated
+    Public Sub LogListUpdated(Optional LogList As LogDataSet = Nothing)
         ' Unlike JobListUpdated, a failure while reading the log is only logged and never
         ' reaches the caller.
         Try
@@ -393,7 +393,7 @@ Public Class WcfService
                 ' Same one-second throttle as JobListUpdated, measured against LogListSent.
                 If DateTime.Now.Subtract(LogListSent).TotalSeconds > 1 Then
                     If LogList Is Nothing Then
-                        LogList = LogHelper.GetLog
+                        LogList = [Shared].LogHelper.GetLog
                     End If
                     For Each kvp As KeyValuePair(Of String, IWcfServiceCallback) In clientRegistry
                         Try

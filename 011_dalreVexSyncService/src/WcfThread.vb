@@ -7,7 +7,7 @@ Imports dalreVex.Sync.Interfaces
 Imports dalreVex.Sync.Model
 
 ''' <summary>
-''' Runs the named-pipe host and forwards queued events to connected monitoring clients until
+''' Runs the net.tcp host and forwards queued events to connected monitoring clients until
 ''' cancelled.
 ''' </summary>
 Public Class WcfThread
@@ -36,8 +36,9 @@ Public Class WcfThread
             ' The host wraps this existing instance, so the loop below can call its notify methods
             ' directly.
             wcfHost = New ServiceHost(wcfService, New Uri(wcfBaseAddress))
-            ' Binding settings come from the configuration entry named "MyBinding".
-            Dim myBinding As New NetNamedPipeBinding("MyBinding")
+            ' Binding settings come from the configuration entry named "MyBinding" (net.tcp: Mono has no
+            ' named pipes for WCF).
+            Dim myBinding As New NetTcpBinding("MyBinding")
             wcfHost.AddServiceEndpoint(GetType(IWcfService), myBinding, serviceName)
             wcfHost.Open()
 
@@ -75,8 +76,9 @@ Public Class WcfThread
             isStopping = True
             LogHelper.Log(My.Resources.StatusStopWcf, title, Nothing)
             Try
-                ' Queued before CompleteAdding, because adding afterwards throws.
-                ThreadCollections.AddWcfMessage(New WcfQueueMessage With {.MessageType = WcfQueueMessage.MessageTypeID.ServiceStopped})
+                ' Sent now, while the host is still open: the host is closed below, before the loop
+                ' would take a queued message.
+                ProcessMessage(New WcfQueueMessage With {.MessageType = WcfQueueMessage.MessageTypeID.ServiceStopped})
                 ThreadCollections.Instance.WcfQueue.CompleteAdding()
             Catch ex As Exception
                 LogHelper.Log(ex, title, Nothing)
@@ -98,8 +100,9 @@ Public Class WcfThread
 #Region "Private Methods"
     Private Sub ProcessMessage(ByVal Msg As WcfQueueMessage)
         Try
-            ' With no client connected, messages are still taken off the queue but discarded.
-            If wcfService.ClientCount > 0 Then
+            ' With no client connected, messages are still taken off the queue; only the reports
+            ' are handled, so that they reach the log.
+            If wcfService.ClientCount > 0 OrElse (Msg.MessageType >= WcfQueueMessage.MessageTypeID.StatusReported AndAlso Msg.MessageType <= WcfQueueMessage.MessageTypeID.ExceptionReported) Then
                 Select Case Msg.MessageType
                     Case WcfQueueMessage.MessageTypeID.ServiceStarting
                         wcfService.ServiceStarting()
@@ -107,6 +110,8 @@ Public Class WcfThread
                         wcfService.ServiceStarted()
                     Case WcfQueueMessage.MessageTypeID.ServiceStopping
                         wcfService.ServiceStopping()
+                    Case WcfQueueMessage.MessageTypeID.ServiceStopped
+                        wcfService.ServiceStopped()
                     Case WcfQueueMessage.MessageTypeID.JobStarted, WcfQueueMessage.MessageTypeID.JobStartedBackground
                         wcfService.JobStarted(Msg.JobID)
                     ' A finished job also changes the job and log lists, so both are refreshed.

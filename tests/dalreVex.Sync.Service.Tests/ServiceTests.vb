@@ -29,7 +29,7 @@ Public Class ServiceTests
                        New With {.ID = LaterJob, .Sched = True, .NextRun = Now.AddDays(1)},
                        New With {.ID = RunJob, .Sched = False, .NextRun = Now.AddDays(1)}}
             Dim r = ds.Job.NewJobRow
-            r.JobID = j.ID : r.JobName = j.ID.ToString : r.JobType = JobType.Download : r.Schedule = j.Sched
+            r.JobID = j.ID : r.JobName = j.ID.ToString : r.UserName = "test" : r.Password = "" : r.JobType = JobType.Download : r.Schedule = j.Sched
             r.ScheduleDays = "0,1,2,3,4,5,6" : r.ScheduleStart = Today : r.ScheduleStop = Today.AddMinutes(1439)
             r.ScheduleIntervalType = 0 : r.ScheduleInterval = 1 : r.NextRunDate = j.NextRun
             ds.Job.AddJobRow(r)
@@ -76,7 +76,7 @@ Public Class ServiceTests
     Public Sub SecondRequestForQueuedJobIsDropped()
         JobRepository.Instance.AddJobToRunQueue(New JobQueueMessage(RunJob, JobSourceType.UI, JobCommandType.Run))
         JobRepository.Instance.AddJobToRunQueue(New JobQueueMessage(RunJob, JobSourceType.Scheduler, JobCommandType.None))
-        Assert.Equal(1, ThreadCollections.Instance.JobRunQueue.Count(Function(m) m.JobID = RunJob))
+        Assert.Equal(1, ThreadCollections.Instance.JobRunQueue.Where(Function(m) m.JobID = RunJob).Count)
         JobRepository.Instance.CancelJob(RunJob)
         ThreadCollections.Instance.JobRunQueue = New BlockingCollection(Of JobQueueMessage)
     End Sub
@@ -101,14 +101,14 @@ Public Class ServiceTests
         Dim wcfThread = StartThread(AddressOf wcf.Start)
         Dim callback As New Callback
         Dim factory As New DuplexChannelFactory(Of IWcfService)(New InstanceContext(callback), New NetTcpBinding(SecurityMode.None),
-                                                               New EndpointAddress("net.tcp://127.0.0.1:8744/SyncAndSave/Sync_And_Save_Service"))
+                                                               New EndpointAddress("net.tcp://127.0.0.1:8733/SyncAndSave/Sync_And_Save_Service"))
         Dim client As IWcfService = Nothing
         For i = 1 To 20
             Try
                 client = factory.CreateChannel()
                 Assert.Equal("Sync And Save Service", client.Register("Test"))
                 Exit For
-            Catch ex As EndpointNotFoundException
+            Catch ex As Exception When i < 20
                 Thread.Sleep(500)
             End Try
         Next
