@@ -23,6 +23,8 @@ Partial Public Class JobForm
     Protected inLeftJustifiedColumn As Integer = 5
     Protected inDataTypeColumn As Integer = 6
     Protected inColumn As Integer = 7
+    ' Schema columns 0 to 8 are system columns; exported fields start here.
+    Protected inFieldExportPos As Integer = 9
 
     Protected inImageKeyColumn As Integer = 0
     Protected inImageValueColumn As Integer = 1
@@ -115,13 +117,13 @@ Partial Public Class JobForm
         Try
             MsgSender = New cSender(Role)
 
-            'Set filter on Master Service... we don't want to see every job save here.
-            Dim FilterSender As New cTypeEquals(QueueMessage.MessageType.InstallAddJob)
-            Dim FilterSender6 As New cTypeEquals(QueueMessage.MessageType.InstallUpdateJob)
-            Dim FilterSender4 As New cTypeEquals(QueueMessage.MessageType.InstallSvcJob)
+            'Take the status, error and job replies that ProcessMessage handles.
+            Dim FilterSender As New cTypeEquals(CStr(Model.SharedConstants.MessageType.Status))
+            Dim FilterSender6 As New cTypeEquals(CStr(Model.SharedConstants.MessageType.ErrorCause))
+            Dim FilterSender4 As New cTypeEquals(CStr(Model.SharedConstants.MessageType.Job))
             Dim FilterRole As New cRoleEquals(Role)
-            ' Each message type is paired with "not from this role". This form still hears job
-            ' installs from other senders but ignores messages sent under its own role.
+            ' Each message type is paired with "not from this role". This form hears replies
+            ' from other senders but ignores messages sent under its own role.
             MsgReceiver.Filter = FilterSender.And_Not(FilterRole).Or_(FilterSender6.And_Not(FilterRole)).Or_(FilterSender4.And_Not(FilterRole))
             MsgReceiver.Filter.FilterName = "Job       "
             MsgReceiver.Connect()

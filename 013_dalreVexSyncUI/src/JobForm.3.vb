@@ -212,7 +212,7 @@ Partial Public Class JobForm
 
                         Select Case JobMessage.Command
                             ' New trees always restart display at the first submission.
-                            Case CommandType.Tree, CommandType.DeleteTree, CommandType.ClearTrees
+                            Case SharedConstants.CommandType.Tree, SharedConstants.CommandType.DeleteTree, SharedConstants.CommandType.ClearTrees
                                 If Not JobMessage.Trees Is Nothing Then
                                     Me.inSubmissionIndex = 0
                                     Me.Trees = JobMessage.Trees
@@ -224,13 +224,13 @@ Partial Public Class JobForm
                                 JobRow.TempBeginDate = Nothing
                                 JobRow.TempEndDate = Nothing
 
-                            Case CommandType.Schemas
+                            Case SharedConstants.CommandType.Schemas
                                 If Not JobMessage.Schema Is Nothing Then
                                     SchemaDataSet.Clear()
                                     SchemaDataSet.Merge(JobMessage.Schema)
                                 End If
 
-                            Case CommandType.DiscoverySubmissions, CommandType.RunDownload
+                            Case SharedConstants.CommandType.DiscoverySubmissions, SharedConstants.CommandType.RunDownload
                                 If Not JobMessage.Job Is Nothing Then
                                     JobRow.LastBeginDate = JobMessage.Job.LastBeginDate
                                     JobRow.LastEndDate = JobMessage.Job.LastEndDate
@@ -276,7 +276,7 @@ Partial Public Class JobForm
                                 End If
 
                             ' List-change events are switched back on after the refresh.
-                            Case CommandType.AddReport
+                            Case SharedConstants.CommandType.AddReport
                                 RecBindingSource.CurrencyManager.Refresh()
                                 RecBindingSource.RaiseListChangedEvents = True
                                 If Not JobMessage.Job Is Nothing Then
@@ -284,7 +284,7 @@ Partial Public Class JobForm
                                     JobRow.AttachmentBytes = JobMessage.Job.AttachmentBytes
                                 End If
 
-                            Case CommandType.GetErrorList, CommandType.DeleteErrorList
+                            Case SharedConstants.CommandType.GetErrorList, SharedConstants.CommandType.DeleteErrorList
                                 If Not JobMessage.Errors Is Nothing Then
                                     Me.BindErrorGrid(False)
                                 End If
@@ -304,7 +304,7 @@ Partial Public Class JobForm
                                 End If
                                 ErrorBindingSource.RaiseListChangedEvents = True
 
-                            Case CommandType.GetSubmissionList
+                            Case SharedConstants.CommandType.GetSubmissionList
                                 If Not JobMessage.SubmissionList Is Nothing Then
                                     SubmissionListDataSet.Clear()
                                     SubmissionListDataSet.Merge(JobMessage.SubmissionList)
@@ -316,7 +316,7 @@ Partial Public Class JobForm
                                 JobRow.TempBeginDate = Nothing
                                 JobRow.TempEndDate = Nothing
 
-                            Case CommandType.UpdateSubmissionList
+                            Case SharedConstants.CommandType.UpdateSubmissionList
                                 If Not JobMessage.Job Is Nothing Then
                                     JobRow.TextBytes = JobMessage.Job.TextBytes
                                     JobRow.AttachmentBytes = JobMessage.Job.AttachmentBytes
@@ -326,7 +326,7 @@ Partial Public Class JobForm
                                 JobRow.TempEndDate = Nothing
                                 RecBindingSource.RaiseListChangedEvents = True
 
-                            Case CommandType.PreviewStatement, CommandType.GetSubmissionInfo
+                            Case SharedConstants.CommandType.PreviewStatement, SharedConstants.CommandType.GetSubmissionInfo
                                 'get here if button is clicked on job form - show data in form -
                                 'if button is clicked in wizard, question mark will navigate to next page and this message is handled in the wizard
                                 'the question mark buttons in the wizard show the info for the form just added
@@ -372,7 +372,7 @@ Partial Public Class JobForm
                             ' The Clear removes the row JobRow pointed at, so JobRow must be
                             ' rebound to the imported row; AcceptChanges first makes the freshly
                             ' loaded job count as unchanged.
-                            Case CommandType.Select
+                            Case SharedConstants.CommandType.Select
                                 If Not JobMessage.Job Is Nothing Then
                                     JobDataSet.Clear()
                                     JobDataSet.Job.ImportRow(JobMessage.Job)
@@ -412,10 +412,10 @@ Partial Public Class JobForm
                                     Me.FleetmaticsDataSet.Merge(JobMessage.Fleetmatics)
                                 End If
 
-                            Case CommandType.DeleteSubmissions
+                            Case SharedConstants.CommandType.DeleteSubmissions
                                 LoadSubmissionListDataSet(False)
 
-                            Case CommandType.GetReportTemplate
+                            Case SharedConstants.CommandType.GetReportTemplate
                                 ' Merged without clearing first, unlike the other branches.
                                 Me.ReportTemplateDataSet.Merge(JobMessage.ReportTemplate)
                         End Select

@@ -290,8 +290,8 @@ Partial Public Class JobForm
                     ' For file-based exports, access to both the export file system and the
                     ' attachment file system is checked before the message is built.
                     Case 0, 2, 1, 19, 8, 20, 9, 39, 59 'mainly files
-                        FileSystemHelper.CheckFileSystemAuth(JobRow.FileSystemType)
-                        FileSystemHelper.CheckFileSystemAuth(JobRow.AttachmentFileSystemType)
+                        [Shared].FileSystemHelper.CheckFileSystemAuth(JobRow.FileSystemType)
+                        [Shared].FileSystemHelper.CheckFileSystemAuth(JobRow.AttachmentFileSystemType)
                 End Select
 
                 Dim jd = New JobDataSet.JobDataTable

@@ -205,7 +205,7 @@ Partial Public Class JobForm
                     ' The button's Tag carries the file system type into the browser. On OK the
                     ' Tag is updated before ConfigureExportPathButton, so the button reflects the
                     ' newly chosen file system.
-                    Dim browseForm As New FileSystemForm(ExportPathTextBox.Text, ExportPathButton.Tag, SharedConstants.FileBrowseType.Save, , , JobRow.JobID)
+                    Dim browseForm As New FileSystemForm(ExportPathTextBox.Text, ExportPathButton.Tag, SharedConstants.FileBrowseType.Save, "", "", JobRow.JobID)
                     If browseForm.ShowDialog = DialogResult.OK Then
                         ExportPathButton.Tag = browseForm.FileSystemType
                         ConfigureExportPathButton()
@@ -216,7 +216,7 @@ Partial Public Class JobForm
                     ' The SharePoint folder picker opens only after the auth check passes;
                     ' otherwise the click does nothing.
                     If FileSystemHelper.CheckFileSystemAuth(SharedConstants.FileSystemType.Sharepoint) Then
-                        Dim sharepointFolderForm As New FolderBrowserForm(SharedConstants.FileSystemType.Sharepoint, SharedConstants.FileBrowseType.Save,, , JobID)
+                        Dim sharepointFolderForm As New FolderBrowserForm(SharedConstants.FileSystemType.Sharepoint, SharedConstants.FileBrowseType.Save, "", "", JobID)
                         If sharepointFolderForm.ShowDialog = DialogResult.OK Then
                             ExportPathTextBox.Text = sharepointFolderForm.SelectedPath
                             ExportPathTextBox.Select()
@@ -287,7 +287,7 @@ Partial Public Class JobForm
     Private Sub TemplateButton_Click(sender As Object, e As EventArgs) Handles TemplatePathButton.Click
         Try
             ' Unlike the export path, the template is browsed in Open mode.
-            Dim browseForm As New FileSystemForm(TemplatePathTextBox.Text, TemplatePathButton.Tag, SharedConstants.FileBrowseType.Open, , , JobRow.JobID)
+            Dim browseForm As New FileSystemForm(TemplatePathTextBox.Text, TemplatePathButton.Tag, SharedConstants.FileBrowseType.Open, "", "", JobRow.JobID)
             If browseForm.ShowDialog = DialogResult.OK Then
                 TemplatePathButton.Tag = browseForm.FileSystemType
                 ConfigureTemplatePathButton()
@@ -326,7 +326,7 @@ Partial Public Class JobForm
         End Try
     End Sub
 
-    Private Sub IncludeTimeInFileNameCheckBox_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub IncludeTimeInFileNameCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles IncludeTimeInFileNameCheckBox.CheckedChanged
         Try
             ConfigureFileOptions()
         Catch ex As Exception

@@ -745,7 +745,6 @@ Partial Class JobForm
         '
         Me.SchemaBindingSource.DataMember = "Schema"
         Me.SchemaBindingSource.DataSource = Me.SchemaDataSet
-        Me.SchemaBindingSource.Sort = "Column"
         '
         'SchemaDataSet
         '
@@ -2540,7 +2539,6 @@ Partial Class JobForm
         '
         Me.JobBindingSource1.DataMember = "Job"
         Me.JobBindingSource1.DataSource = Me.JobDataSet1
-        Me.JobBindingSource1.Sort = "JobName"
         '
         'JobDataSet1
         '
@@ -2923,6 +2921,8 @@ Partial Class JobForm
         Me.FieldsContextMenuStrip.ResumeLayout(False)
         CType(Me.SchemaBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SchemaDataSet, System.ComponentModel.ISupportInitialize).EndInit()
+        ' Mono's BindingSource takes a sort only once it and its data set are initialized.
+        Me.SchemaBindingSource.Sort = "Column"
         Me.SourceToolStrip.ResumeLayout(False)
         Me.SourceToolStrip.PerformLayout()
         Me.AttachmentsTabPage.ResumeLayout(False)
@@ -3027,6 +3027,8 @@ Partial Class JobForm
         Me.TableLayoutPanel1.PerformLayout()
         CType(Me.JobBindingSource1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.JobDataSet1, System.ComponentModel.ISupportInitialize).EndInit()
+        ' Mono's BindingSource takes a sort only once it and its data set are initialized.
+        Me.JobBindingSource1.Sort = "JobName"
         Me.SubmissionGroupBox.ResumeLayout(False)
         Me.TableLayoutPanel4.ResumeLayout(False)
         Me.TableLayoutPanel4.PerformLayout()

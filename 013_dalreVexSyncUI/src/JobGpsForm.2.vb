@@ -400,7 +400,7 @@ Partial Public Class JobGpsForm
       Dim submittedJob = New JobDataSet.JobDataTable
       JobDataSet.Job.CopyToDataTable(submittedJob, LoadOption.OverwriteChanges)
 
-      Dim msg As New JobMessage(SharedConstants.JobCommandType.ExportOneRecord,
+      Dim msg As New JobMessage(SharedConstants.JobCommandType.Execute,
                                 SharedConstants.JobSourceType.GuiAdd,
                                 CType(submittedJob.Rows(0), JobDataSet.JobRow),
                                 SchemaDataSet,

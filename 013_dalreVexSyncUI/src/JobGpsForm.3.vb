@@ -52,7 +52,7 @@ Partial Public Class JobGpsForm
                                Nothing, _
                                ErrorDataSet, _
                                Nothing, _
-                               FormDataSet)
+                               FormDataSet, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
         ' ... queue it for transmission ...
         MsgSender.SendMessage(msg)
@@ -101,7 +101,7 @@ Partial Public Class JobGpsForm
             Dim msg As New JobMessage(SharedConstants.JobCommandType.PopulateSchema, _
                                    SharedConstants.JobSourceType.Gps, _
                                    dtJob.Rows(0), _
-                                   dtSchema)
+                                   dtSchema, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
             ' ... queue it for transmission ...
             MsgSender.SendMessage(msg)
@@ -706,7 +706,7 @@ Partial Public Class JobGpsForm
                                Nothing, _
                                Nothing, _
                                Nothing, _
-                               DeviceDataSet)
+                               DeviceDataSet, Nothing, Nothing, Nothing, Nothing, Nothing)
 
         ' ... queue it for transmission ...
         MsgSender.SendMessage(msg)

@@ -42,7 +42,7 @@ Partial Public Class JobGpsForm
             JobDataSet.Job.CopyToDataTable(jobDataTable, LoadOption.OverwriteChanges)
 
             ' Rows(0) requires the job table to hold at least one row.
-            Dim m As New JobMessage(JobCommandType.Preview, JobSourceType.JobGps, CType(jobDataTable.Rows(0), Model.JobDataSet.JobRow), SchemaDataSet, Nothing, ErrorDataSet, Nothing, FormDataSet, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+            Dim m As New JobMessage(SharedConstants.JobCommandType.Preview, SharedConstants.JobSourceType.JobGps, CType(jobDataTable.Rows(0), Model.JobDataSet.JobRow), SchemaDataSet, Nothing, ErrorDataSet, Nothing, FormDataSet, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
             Me.MsgSender.SendMessage(m)
 
             Me.ClickFeedback()
@@ -54,7 +54,7 @@ Partial Public Class JobGpsForm
             Me.JobBindingSource.EndEdit()
             Dim jobDataTable As New Model.JobDataSet.JobDataTable
             JobDataSet.Job.CopyToDataTable(jobDataTable, LoadOption.OverwriteChanges)
-            Dim m As New JobMessage(JobCommandType.GpsChange, JobSourceType.JobGps, CType(jobDataTable.Rows(0), Model.JobDataSet.JobRow), Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, DeviceDataSet, Nothing, Nothing, Nothing, Nothing, Nothing)
+            Dim m As New JobMessage(SharedConstants.JobCommandType.GpsChange, SharedConstants.JobSourceType.JobGps, CType(jobDataTable.Rows(0), Model.JobDataSet.JobRow), Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, DeviceDataSet, Nothing, Nothing, Nothing, Nothing, Nothing)
             treeResults.Nodes.Clear()
             Me.TreeProgressBar.Visible = True
             Me.MsgSender.SendMessage(m)
@@ -82,29 +82,29 @@ Partial Public Class JobGpsForm
                 If extensionInfo.Count = 2 Then extensionExt = extensionInfo(1)
 
                 Select Case Me.ExportTypeComboBox.SelectedValue
-                    Case ExportType.XML
+                    Case SharedConstants.ExportType.XML
                         Me.ExportFileTextBox.Text = extensionName & ".xml"
-                    Case ExportType.JSON
+                    Case SharedConstants.ExportType.JSON
                         Me.ExportFileTextBox.Text = extensionName & ".json"
-                    Case ExportType.CSV
+                    Case SharedConstants.ExportType.CSV
                         Me.ExportFileTextBox.Text = extensionName & ".csv"
-                    Case ExportType.DelimitedTxt, ExportType.FixedTxt
+                    Case SharedConstants.ExportType.DelimitedTxt, SharedConstants.ExportType.FixedTxt
                         ' Text types keep any extension already present, so "data.tab" stays as it
                         ' is; "data" becomes "data.txt".
                         If extensionExt = "" Then
                             Me.ExportFileTextBox.Text = extensionName & ".txt"
                         End If
-                    Case ExportType.Access_2000_2003, ExportType.Access_2010
+                    Case SharedConstants.ExportType.Access_2000_2003, SharedConstants.ExportType.Access_2010
                         Me.ExportFileTextBox.Text = extensionName & ".mdb"
-                    Case ExportType.Access_2007_2010_2013, ExportType.Access_2013_2016
+                    Case SharedConstants.ExportType.Access_2007_2010_2013, SharedConstants.ExportType.Access_2013_2016
                         Me.ExportFileTextBox.Text = extensionName & ".accdb"
-                    Case ExportType.Excel_2003
+                    Case SharedConstants.ExportType.Excel_2003
                         Me.ExportFileTextBox.Text = extensionName & ".xls"
-                    Case ExportType.Excel_2007_2010_2013
+                    Case SharedConstants.ExportType.Excel_2007_2010_2013
                         Me.ExportFileTextBox.Text = extensionName & ".xlsx"
-                    Case ExportType.Excel_2013_2016
+                    Case SharedConstants.ExportType.Excel_2013_2016
                         Me.ExportFileTextBox.Text = extensionName & ".xlsm"
-                    Case ExportType.relatedTables, ExportType.NationBuilder, ExportType.SalesForce, ExportType.Dynamics, ExportType.InfusionSoft, ExportType.Gov_DIBBS, ExportType.Gov_eDoctors, ExportType.Zoho
+                    Case SharedConstants.ExportType.relatedTables, SharedConstants.ExportType.NationBuilder, SharedConstants.ExportType.SalesForce, SharedConstants.ExportType.Dynamics, SharedConstants.ExportType.InfusionSoft, SharedConstants.ExportType.Gov_DIBBS, SharedConstants.ExportType.Gov_eDoctors, SharedConstants.ExportType.Zoho
                         ' Option Compare Text makes these matches case-insensitive, so "CSV" is
                         ' stripped too. Extensions not listed here are kept as typed.
                         Select Case extensionExt

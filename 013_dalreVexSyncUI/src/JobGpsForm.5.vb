@@ -222,19 +222,19 @@ Partial Public Class JobGpsForm
             Dim day As String = arrData(i)
             ' CStr of an enum gives its number as text, and Option Compare Text makes these
             ' comparisons case-insensitive.
-            If day = CStr(ScheduleDay.Sunday) Then
+            If day = CStr(SharedConstants.DaysOfTheWeek.Sunday) Then
                 Me.SundayCheckBox.Checked = True
-            ElseIf day = CStr(ScheduleDay.Monday) Then
+            ElseIf day = CStr(SharedConstants.DaysOfTheWeek.Monday) Then
                 Me.MondayCheckBox.Checked = True
-            ElseIf day = CStr(ScheduleDay.Tuesday) Then
+            ElseIf day = CStr(SharedConstants.DaysOfTheWeek.Tuesday) Then
                 Me.TuesdayCheckBox.Checked = True
-            ElseIf day = CStr(ScheduleDay.Wednesday) Then
+            ElseIf day = CStr(SharedConstants.DaysOfTheWeek.Wednesday) Then
                 Me.WednesdayCheckBox.Checked = True
-            ElseIf day = CStr(ScheduleDay.Thursday) Then
+            ElseIf day = CStr(SharedConstants.DaysOfTheWeek.Thursday) Then
                 Me.ThursdayCheckBox.Checked = True
-            ElseIf day = CStr(ScheduleDay.Friday) Then
+            ElseIf day = CStr(SharedConstants.DaysOfTheWeek.Friday) Then
                 Me.FridayCheckBox.Checked = True
-            ElseIf day = CStr(ScheduleDay.Saturday) Then
+            ElseIf day = CStr(SharedConstants.DaysOfTheWeek.Saturday) Then
                 Me.SaturdayCheckBox.Checked = True
             End If
         Next

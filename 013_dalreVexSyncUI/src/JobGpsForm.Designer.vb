@@ -524,7 +524,6 @@ Partial Class JobGpsForm
         ' 
         SchemaBindingSource.DataMember = "Schema"
         SchemaBindingSource.DataSource = SchemaDataSet
-        SchemaBindingSource.Sort = "Column"
         ' 
         ' SchemaDataSet
         ' 
@@ -1611,6 +1610,8 @@ Partial Class JobGpsForm
         CType(DataTypeDataSet, ComponentModel.ISupportInitialize).EndInit()
         CType(SchemaBindingSource, ComponentModel.ISupportInitialize).EndInit()
         CType(SchemaDataSet, ComponentModel.ISupportInitialize).EndInit()
+        ' Mono's BindingSource takes a sort only once it and its data set are initialized.
+        SchemaBindingSource.Sort = "Column"
         SourceToolStrip.ResumeLayout(False)
         SourceToolStrip.PerformLayout()
         CType(LogBindingSource, ComponentModel.ISupportInitialize).EndInit()

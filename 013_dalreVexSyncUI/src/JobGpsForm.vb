@@ -23,31 +23,29 @@ Partial Public Class JobGpsForm
     Private Msg As Utilities.JobMessage ' Current status message for this form
     Private JobRow As Model.JobDataSet.JobRow ' DataRow for current job (to hold row for use after form is closed)
     ''' <summary>
-    ''' These column indexes default to 0 until they are set. 0 is a valid index, so a lookup done
-    ''' before assignment reads the first grid column instead of failing.
+    ''' Grid column indexes, in the order of the format grid's columns (as in JobForm).
     ''' </summary>
     Private inSubmissionIndex As Integer ' Column Index of current submission grid
-    Private inColumnDisplay As Integer ' Column Index of current submission grid column display
-    Private inValueColumn As Integer ' Column Index of current submission grid column value
-    Private inColumnNameColumn As Integer ' Column Index of current submission grid column name
-    Private inLengthColumn As Integer ' Column Index of current submission grid column length
-    Private inLeftJustifiedColumn As Integer ' Column Index of current submission grid column left justified
-    Private inDataTypeColumn As Integer ' Column index of current submission grid column data type
-    Private inColumn As Integer ' Column index of any current submission grid column
+    Private inColumnDisplay As Integer = 0 ' Column Index of current submission grid column display
+    Private inValueColumn As Integer = 1 ' Column Index of current submission grid column value
+    Private inColumnNameColumn As Integer = 2 ' Column Index of current submission grid column name
+    Private inLengthColumn As Integer = 4 ' Column Index of current submission grid column length
+    Private inLeftJustifiedColumn As Integer = 5 ' Column Index of current submission grid column left justified
+    Private inDataTypeColumn As Integer = 6 ' Column index of current submission grid column data type
+    Private inColumn As Integer = 7 ' Column index of any current submission grid column
     Private inImageKeyColumn As Integer ' Column index of grid image key column
-    Private inImageValueColumn As Integer ' Column index of grid image value column
-    Private inImageBrowseColumn As Integer ' Column index of image file dialog browse column
+    Private inImageValueColumn As Integer = 1 ' Column index of grid image value column
+    Private inImageBrowseColumn As Integer = 2 ' Column index of image file dialog browse column
     ''' <summary>
-    ''' Tab indexes also start at 0, which is the first tab page, so an index left unset matches the
-    ''' first tab rather than no tab.
+    ''' Tab indexes, in the order of TabControl1's pages.
     ''' </summary>
     Private inSettingsTab As Integer ' Settings tab
-    Private inFormatTab As Integer ' Format tab
-    Private inDeviceTab As Integer ' Devices tab
-    Private inScheduleTab As Integer ' Schedule tab
-    Private inErrorTab As Integer
-    Private inLogTab As Integer
-    Private inAdvancedTab As Integer
+    Private inFormatTab As Integer = 1 ' Format tab
+    Private inDeviceTab As Integer = 2 ' Devices tab
+    Private inScheduleTab As Integer = 3 ' Schedule tab
+    Private inErrorTab As Integer = 4
+    Private inLogTab As Integer = 5
+    Private inAdvancedTab As Integer = 6
     Private boAddingNewRow As Boolean ' Adding a new row to the grid on the format tab
     ''' <summary>
     ''' This is a value type that starts as an empty rectangle at the origin with zero size until a

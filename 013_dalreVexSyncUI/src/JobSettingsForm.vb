@@ -62,20 +62,20 @@ Public Class JobSettingsForm
         Me.Text = My.Resources.JobSettings.Title + " | " + Job.JobName
 
         Select Case Job.JobType
-            Case JobType.HTTP 'Box Cloud
+            Case SharedConstants.JobType.HTTP 'Box Cloud
                 UserNameLabel.Text = My.Resources.JobSettings.WebService
                 AccountNameLabel.Visible = False
                 AccountNameTextBox.Visible = False
-            Case JobType.Email
+            Case SharedConstants.JobType.Email
                 UserNameLabel.Text = My.Resources.JobSettings.Email
                 If Not Job.IsAccountNameNull Then
                     AccountNameTextBox.Text = Job.AccountName
                 End If
-            Case JobType.QuickBooks
+            Case SharedConstants.JobType.QuickBooks
                 UserNameLabel.Text = My.Resources.JobSettings.WebService
                 AccountNameLabel.Visible = False
                 AccountNameTextBox.Visible = False
-            Case JobType.FTP
+            Case SharedConstants.JobType.FTP
                 UserNameLabel.Text = My.Resources.JobSettings.Email
                 If Not Job.IsAccountNameNull Then
                     AccountNameTextBox.Text = Job.AccountName
@@ -113,7 +113,7 @@ Public Class JobSettingsForm
         Dim JobNameChange As Boolean = False
         Dim OldUserName As String = Nothing
         Select Case Job.JobType
-            Case JobType.HTTP, JobType.QuickBooks
+            Case SharedConstants.JobType.HTTP, SharedConstants.JobType.QuickBooks
                 ' The entry is reduced to a web service ID before comparing. Entries that yield
                 ' the same ID therefore count as no change.
                 UserName = DFParser.GetWSIDFromEntry(UserName)
@@ -137,7 +137,7 @@ Public Class JobSettingsForm
             LogHelper.Log("Changing web service from " & OldUserName & " to " & UserName, "Change Web Service", Job.JobID, TraceEventType.Information)
 
             Select Case Job.JobType
-                Case JobType.QuickBooks
+                Case SharedConstants.JobType.QuickBooks
                     ' validate new web service
 
                     Dim JobSchema As New SchemaDataSet
@@ -189,13 +189,13 @@ Public Class JobSettingsForm
     Private Sub JobSettingsForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
             Select Case Job.JobType
-                Case JobType.HTTP 'Cloud
+                Case SharedConstants.JobType.HTTP 'Cloud
                     HelpHelper.ViewHelp(HelpHelper.HelpScreen.Job_Settings_Dialog_Cloud)
-                Case JobType.Email 'Email
+                Case SharedConstants.JobType.Email 'Email
                     HelpHelper.ViewHelp(HelpHelper.HelpScreen.Job_Settings_Dialog_Email)
-                Case JobType.QuickBooks
+                Case SharedConstants.JobType.QuickBooks
                     HelpHelper.ViewHelp(HelpHelper.HelpScreen.Job_Settings_Dialog_QuickBooks)
-                Case JobType.FTP 'FTP
+                Case SharedConstants.JobType.FTP 'FTP
                     HelpHelper.ViewHelp(HelpHelper.HelpScreen.Job_Settings_Dialog_FTP)
             End Select
         ElseIf e.KeyCode = Keys.Enter Then

@@ -163,6 +163,8 @@ Partial Public Class JobUploadForm
         ' really closes.
         If e.Cancel = False Then
             MsgReceiver.Disconnect()
+            ' Detaches the Tick handler from the shared application timer.
+            UITimer = Nothing
             ToolTip1 = Nothing
             My.Application.CloseJobForms(JobRow.JobID)
         End If

@@ -7,7 +7,6 @@ Imports dalreVex.Sync.Shared
 Partial Public Class JobUploadForm
     Inherits BaseForm
 
-    Private Property MsgSender As MessageBus.cSender
 
 #Region "Events"
 

@@ -416,7 +416,7 @@ Partial Public Class JobUploadForm
                     ' applied with a QuickBooks Online type selected, not only on the first
                     ' selection. In Visual Basic a token of Nothing also equals "", so it triggers
                     ' the call as well.
-                    If [Shared].Vars.Inst.Vals.QBOToken = "" Then ConnectionLocal.QBOAuth(True)
+                    If [Shared].Vars.Inst.Vals.QBOToken = "" Then [Shared].ConnectionLocal.QBOAuth(True)
                 Case SharedConstants.ExportType.Salesforce
                     DatabaseIntegratedAuthCheckBox.Visible = False
                     DatabaseServerLabel.Visible = False

@@ -100,6 +100,7 @@ Partial Public Class MainForm
     LogDataGridView.UseWaitCursor = True
 
     SetLanguageMenu(Vars.Inst.Vals.Language)
+    SetFeatures()
 
     ' LoadJob is sent before Start.
     MsgSender.SendMessage(New CommandMessage(SharedConstants.CommandMessageType.LoadJob))
@@ -121,7 +122,7 @@ Partial Public Class MainForm
     ' for Design or Configuration instances.
     If (Not ((Vars.Inst.InstanceType = SharedConstants.InstanceType.Design) Or (Vars.Inst.InstanceType = SharedConstants.InstanceType.Configuration))) Then
       If (Not My.Settings.AccountsDialogCompleted) Then
-        Dim pAccountWizardForm As New AccountWizardForm
+        Dim pAccountWizardForm As New LicenseWizardForm
         pAccountWizardForm.Show()
         pAccountWizardForm.Activate()
       End If
@@ -308,7 +309,7 @@ Partial Public Class MainForm
     MyBase.WndProc(m)
   End Sub
 
-  Private Sub ShowMe()
+  Private Sub ShowMe() Handles OpenToolStripMenuItem.Click, NotifyIcon1.DoubleClick
     If (Vars.Inst.UserInterfaceState = SharedConstants.UIState.TrayIcon) Then
       ' Setting the flag before restoring lets the Resize handler turn the tray icon off and
       ' record the Normal state.

@@ -310,13 +310,13 @@ Partial Public Class MainForm
             'CommandType.text normal, CommandType.StoredProcedure delete.
             Select Case Msg.Job.JobType
                 ' A job type not listed here opens no window.
-                Case Model.JobType.FormDownload 'Old pre 1.7 Jobs.
+                Case Model.SharedConstants.JobType.Download 'Old pre 1.7 Jobs.
                     OpenDownloadJob(Msg)
-                Case Model.JobType.Upload
+                Case Model.SharedConstants.JobType.Upload
                     OpenUploadJob(Msg)
-                Case Model.JobType.Dispatch
+                Case Model.SharedConstants.JobType.Dispatch
                     OpenDispatchJob(Msg)
-                Case Model.JobType.Gps
+                Case Model.SharedConstants.JobType.Gps
                     OpenGpsJob(Msg)
             End Select
         End If
@@ -459,7 +459,7 @@ Partial Public Class MainForm
             ' A BackgroundProcessType not listed here leaves the label text unchanged but still
             ' shows the separator.
             Select Case Vars.Inst.Vals.BackgroundProcessType
-                Case BackgroundProcess.UI
+                Case SchedulerType.UI
                     If Vars.Inst.InstanceType = InstanceType.UI Then
                         SchedulerToolStripLabel.Text = String.Format(My.Resources.Main.Scheduler, My.Resources.Main.SchedulerUIThis)
                     Else
@@ -472,9 +472,9 @@ Partial Public Class MainForm
                             SchedulerToolStripLabel.Text = String.Format(My.Resources.Main.Scheduler, User)
                         End If
                     End If
-                Case BackgroundProcess.Task
+                Case SchedulerType.Task
                     SchedulerToolStripLabel.Text = String.Format(My.Resources.Main.Scheduler, My.Resources.Main.SchedulerTask)
-                Case BackgroundProcess.Service
+                Case SchedulerType.Service
                     ' A visible Start Service button is taken to mean the service is stopped.
                     If StartServiceToolStripButton.Visible = True Then
                         SchedulerToolStripLabel.Text = String.Format(My.Resources.Main.Scheduler, My.Resources.Main.SchedulerServiceStopped)

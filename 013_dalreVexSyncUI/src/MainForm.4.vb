@@ -15,7 +15,7 @@ Imports System.Management
 Partial Public Class MainForm
     Inherits BaseForm
 
-    Private Sub EditToolStripButton_Click(sender As Object, e As EventArgs) Handles EditToolStripButton.Click
+    Private Sub EditToolStripButton_Click(sender As Object, e As EventArgs) Handles EditToolStripButton.Click, RunToolStripButton.Click
         JobDataGridView.EndEdit()
 
         'edit all where selected is checked
@@ -46,7 +46,7 @@ Partial Public Class MainForm
         ' collected before it are still sent and the rest are skipped.
         For Each JobID As Guid In JobIDs
             LogHelper.Log("Editing job " & JobID.ToString, "Main Menu", JobID, TraceEventType.Information)
-            MsgSender.SendMessage(New JobIDMessage(JobIDCommandType.EditJob, JobID, JobSourceType.None))
+            MsgSender.SendMessage(New JobIDMessage(If(sender Is RunToolStripButton, JobIDCommandType.Start, JobIDCommandType.EditJob), JobID, JobSourceType.None))
         Next
 
     End Sub
@@ -162,23 +162,23 @@ Partial Public Class MainForm
         Next
     End Sub
 
-    Private Sub NewJobToolStripButton_Click(sender As Object, e As EventArgs) Handles NewJobToolStripButton.Click
+    Private Sub NewJobToolStripButton_Click(sender As Object, e As EventArgs) Handles NewJobToolStripButton.Click, NewJobToolStripMenuItem1.Click
         NewJob()
     End Sub
 
-    Private Sub NewUploadJobToolStripButton_Click(sender As Object, e As EventArgs) Handles NewUploadJobToolStripButton.Click
+    Private Sub NewUploadJobToolStripButton_Click(sender As Object, e As EventArgs) Handles NewUploadJobToolStripButton.Click, NewUploadJobToolStripMenuItem1.Click
         NewUploadJob()
     End Sub
 
-    Private Sub NewDispatchJobToolStripButton_Click(sender As Object, e As EventArgs) Handles NewDispatchJobToolStripButton.Click
+    Private Sub NewDispatchJobToolStripButton_Click(sender As Object, e As EventArgs) Handles NewDispatchJobToolStripButton.Click, NewDispatchJobToolStripMenuItem1.Click
         NewDispatchJob()
     End Sub
 
-    Private Sub GpsToolStripButton_Click(sender As Object, e As EventArgs) Handles NewGpsToolStripButton.Click
+    Private Sub GpsToolStripButton_Click(sender As Object, e As EventArgs) Handles NewGpsToolStripButton.Click, NewGPSTrackJobToolStripMenuItem.Click
         NewGpsJob()
     End Sub
 
-    Private Sub RunScheduledToolStripButton_Click(sender As Object, e As EventArgs) Handles RunScheduledToolStripButton.Click
+    Private Sub RunScheduledToolStripButton_Click(sender As Object, e As EventArgs) Handles RunScheduledToolStripButton.Click, RunScheduledJobsToolStripMenuItem.Click, RunScheduledJobsToolStripMenuItem1.Click
         Vars.Inst.Vals.RunTimer = Not Vars.Inst.Vals.RunTimer
         ' The toggled value is saved before ReSetupTimer is sent, so it persists even if sending
         ' throws.
@@ -290,11 +290,116 @@ Partial Public Class MainForm
     Private Sub LicenseStatusStrip_Click(sender As Object, e As EventArgs) Handles LicenseStatusStrip.Click
 
         ' Each click opens a new modeless wizard, so several can be open at once.
-        Dim AccountForm As New AccountWizardForm
+        Dim AccountForm As New LicenseWizardForm
 
         AccountForm.Show()
         AccountForm.Activate()
 
+    End Sub
+
+    Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click, ExitToolStripMenuItem1.Click
+        CloseForm = True
+        Close()
+    End Sub
+
+    Private Sub OptionsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OptionsToolStripMenuItem.Click
+        Using f As New OptionsForm : f.ShowDialog(Me) : End Using
+    End Sub
+
+    Private Sub LicenseToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles LicenseToolStripMenuItem1.Click
+        Using f As New LicenseForm : f.ShowDialog(Me) : End Using
+    End Sub
+
+    Private Sub AboutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AboutToolStripMenuItem.Click
+        Using f As New AboutForm(ServiceType) : f.ShowDialog(Me) : End Using
+    End Sub
+
+    Private Sub CheckForUpdatesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click
+        MsgSender.SendMessage(New CommandMessage(CommandMessageType.CheckForUpdates))
+    End Sub
+
+    Private Sub SendLogsToSupportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SendLogsToSupportToolStripMenuItem.Click
+        MsgSender.SendMessage(New CommandMessage(CommandMessageType.UploadLogs))
+    End Sub
+
+    Private Sub ViewLogToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewLogToolStripMenuItem.Click
+        Process.Start(Utilities.Log.Instance.FullLogFileName)
+    End Sub
+
+    Private Sub ConfigurationDataToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConfigurationDataToolStripMenuItem.Click
+        Process.Start(My.Computer.FileSystem.SpecialDirectories.AllUsersApplicationData)
+    End Sub
+
+    Private Sub ConnectToDropboxToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConnectToDropboxToolStripMenuItem.Click
+        OAuth.CheckOAuth(OAuthType.Dropbox)
+    End Sub
+
+    Private Sub ConnectToBoxToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConnectToBoxToolStripMenuItem.Click
+        OAuth.CheckOAuth(OAuthType.Box)
+    End Sub
+
+    Private Sub ConnectToGoogleDriveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConnectToGoogleDriveToolStripMenuItem.Click
+        OAuth.CheckOAuth(OAuthType.GoogleDrive)
+    End Sub
+
+    Private Sub ConnectToQuickBooksOnlineToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConnectToQuickBooksOnlineToolStripMenuItem.Click
+        OAuth.CheckOAuth(OAuthType.QBO)
+    End Sub
+
+    Private Sub DebugToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DebugToolStripMenuItem.Click
+        Vars.Inst.Vals.Debug = DebugToolStripMenuItem.Checked
+        Vars.Inst.Save()
+        Utilities.Log.Instance.SetDebug(Vars.Inst.Debug)
+    End Sub
+
+    Private Sub EnglishToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EnglishToolStripMenuItem.Click
+        SetLanguage("en")
+        SetLanguageMenu("en")
+    End Sub
+
+    Private Sub EspañolToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EspañolToolStripMenuItem.Click
+        SetLanguage("es")
+        SetLanguageMenu("es")
+    End Sub
+
+    Private Sub OnlineManualToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OnlineManualToolStripMenuItem.Click
+        Process.Start(My.Settings.OnlineManual)
+    End Sub
+
+    Private Sub ReleaseNotesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ReleaseNotesToolStripMenuItem.Click
+        Process.Start(My.Settings.SupportSite)
+    End Sub
+
+    ''' <summary>
+    ''' Reads the job row of a file that Export wrote and saves it as a new job.
+    ''' </summary>
+    Private Sub ImportJobToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportJobToolStripMenuItem.Click
+        Using dlg As New OpenFileDialog With {.Filter = "XML (*.xml)|*.xml"}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Try
+                Dim ds As New JobDataSet
+                ds.ReadXml(dlg.FileName, XmlReadMode.IgnoreSchema)
+                Dim row As JobDataSet.JobRow = ds.Job(0)
+                row.JobID = Guid.NewGuid
+                MsgSender.SendMessage(New JobMessage(JobCommandType.Save, JobSourceType.User, row, Nothing))
+            Catch ex As Exception
+                PostException(ex, "Import Job")
+            End Try
+        End Using
+    End Sub
+
+    Private Sub ProcessServiceStatusMessage(Msg As ServiceStatusMessage)
+        Select Case Msg.ServiceStatus
+            Case ServiceStatus.Connected, ServiceStatus.Started
+                StartServiceToolStripButton.Visible = False
+            Case ServiceStatus.ConnectionFailed, ServiceStatus.Disconnected, ServiceStatus.Stopped
+                StartServiceToolStripButton.Visible = (Vars.Inst.Vals.BackgroundProcessType = SchedulerType.WindowsService)
+                StartServiceToolStripButton.Enabled = True
+            Case Else
+                Exit Sub
+        End Select
+        ServiceToolStripSeparator.Visible = StartServiceToolStripButton.Visible
+        SetSchedulerText()
     End Sub
 
     ''' <summary>

@@ -128,7 +128,6 @@ Partial Class MainForm
         '
         Me.JobListBindingSource.DataMember = "JobList"
         Me.JobListBindingSource.DataSource = Me.JobListDataSet1
-        Me.JobListBindingSource.Sort = "JobName"
         '
         'JobListDataSet1
         '
@@ -139,7 +138,6 @@ Partial Class MainForm
         '
         Me.LogBindingSource.DataMember = "Log"
         Me.LogBindingSource.DataSource = Me.LogDataSet
-        Me.LogBindingSource.Sort = "LogDate DESC"
         '
         'LogDataSet
         '
@@ -795,6 +793,9 @@ Partial Class MainForm
         CType(Me.JobListDataSet1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.LogBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.LogDataSet, System.ComponentModel.ISupportInitialize).EndInit()
+        ' Mono sorts a binding source only once its list is bound, after EndInit.
+        Me.JobListBindingSource.Sort = "JobName"
+        Me.LogBindingSource.Sort = "LogDate DESC"
         Me.ContextMenuStrip1.ResumeLayout(False)
         Me.SplitContainer1.Panel1.ResumeLayout(False)
         Me.SplitContainer1.Panel2.ResumeLayout(False)

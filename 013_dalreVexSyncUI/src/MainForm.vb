@@ -200,8 +200,8 @@ Partial Public Class MainForm
         Try
             MyBase.OnLoad(e)
         Catch ex As Exception
-            If ex.StackTrace.Contains("HideSplashScreen") Then
-            End If
+            ' Only the splash screen's closing race is ignored here.
+            If Not ex.StackTrace.Contains("HideSplashScreen") Then Throw
         End Try
     End Sub
 

@@ -131,7 +131,9 @@ Public Class MainThread
             LogHelper.Log(ex, "Shut Down", Nothing)
         End Try
         Try
-            Application.Exit()
+            ' Exit runs on the UI thread; closing forms from this thread hangs once the UI loop has ended.
+            Dim Main As Form = Application.OpenForms.OfType(Of MainForm).FirstOrDefault
+            If Main IsNot Nothing Then Main.BeginInvoke(New MethodInvoker(AddressOf Application.Exit))
         Catch ex As Exception
             LogHelper.Log(ex, "Shut Down", Nothing)
         End Try
@@ -559,7 +561,7 @@ Public Class MainThread
                 Catch ex As Exception
                     PostException(ex, "Post Configuration Error", Nothing)
                 End Try
-            Case SharedConstants.CommandMessageType.ToggleTimer
+            Case SharedConstants.CommandMessageType.ToggleTimer, SharedConstants.CommandMessageType.Start
                 Try
                     RefreshJobTimer()
                 Catch ex As Exception

@@ -6,5 +6,13 @@ Class NativeMethods
     <Runtime.InteropServices.DllImport("user32")> _
     Public Shared Function RegisterWindowMessage(message As String) As Integer
     End Function
-    Public Shared ReadOnly WM_SHOWSYNCANDSAVE As Integer = RegisterWindowMessage("WM_SHOWSYNCANDSAVE")
+    Public Shared ReadOnly WM_SHOWSYNCANDSAVE As Integer = RegisterShowMessage()
+    ' Where user32 is missing (Mono on Linux) no window message carries -1, so WndProc matches none.
+    Private Shared Function RegisterShowMessage() As Integer
+        Try
+            Return RegisterWindowMessage("WM_SHOWSYNCANDSAVE")
+        Catch ex As Exception When TypeOf ex Is DllNotFoundException OrElse TypeOf ex Is EntryPointNotFoundException
+            Return -1
+        End Try
+    End Function
 End Class

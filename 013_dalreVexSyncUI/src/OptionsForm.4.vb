@@ -512,6 +512,10 @@ Partial Public Class OptionsForm
         Cursor.Current = Cursors.Default
     End Sub
 
+    Private Function GetShortcutTargetFile(ByVal ShortcutFileName As String) As String
+        Return CType(New IWshRuntimeLibrary.WshShellClass().CreateShortcut(ShortcutFileName), IWshRuntimeLibrary.IWshShortcut).TargetPath
+    End Function
+
     Private Function GetStartupLinkPath() As String
         ' Holds the step reached so far, so the logged exception shows where the lookup stopped.
         Dim argument As String = "None"

@@ -556,12 +556,12 @@ Partial Class OptionsForm
         'BackgroundProcessTypeComboBox
         '
         resources.ApplyResources(Me.BackgroundProcessTypeComboBox, "BackgroundProcessTypeComboBox")
-        Me.BackgroundProcessTypeComboBox.DataSource = Me.BackgroundProcessTypeDataSet
-        Me.BackgroundProcessTypeComboBox.DisplayMember = "Options.OptionName"
+        Me.BackgroundProcessTypeComboBox.DataSource = Me.BackgroundProcessTypeDataSet.Options
+        Me.BackgroundProcessTypeComboBox.DisplayMember = "OptionName"
         Me.BackgroundProcessTypeComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.BackgroundProcessTypeComboBox.FormattingEnabled = True
         Me.BackgroundProcessTypeComboBox.Name = "BackgroundProcessTypeComboBox"
-        Me.BackgroundProcessTypeComboBox.ValueMember = "Options.OptionID"
+        Me.BackgroundProcessTypeComboBox.ValueMember = "OptionID"
         '
         'BackgroundProcessTypeDataSet
         '
@@ -2432,12 +2432,12 @@ Partial Class OptionsForm
         'SharepointAuthorizationTypeComboBox
         '
         resources.ApplyResources(Me.SharepointAuthorizationTypeComboBox, "SharepointAuthorizationTypeComboBox")
-        Me.SharepointAuthorizationTypeComboBox.DataSource = Me.AuthorizationType
-        Me.SharepointAuthorizationTypeComboBox.DisplayMember = "AuthorizationType.AuthorizationTypeName"
+        Me.SharepointAuthorizationTypeComboBox.DataSource = Me.AuthorizationType._AuthorizationType
+        Me.SharepointAuthorizationTypeComboBox.DisplayMember = "AuthorizationTypeName"
         Me.SharepointAuthorizationTypeComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.SharepointAuthorizationTypeComboBox.FormattingEnabled = True
         Me.SharepointAuthorizationTypeComboBox.Name = "SharepointAuthorizationTypeComboBox"
-        Me.SharepointAuthorizationTypeComboBox.ValueMember = "AuthorizationType.AuthorizationType"
+        Me.SharepointAuthorizationTypeComboBox.ValueMember = "AuthorizationType"
         '
         'AuthorizationType
         '

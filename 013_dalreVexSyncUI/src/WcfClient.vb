@@ -175,14 +175,14 @@ Public NotInheritable Class WcfClient
             LogHelper.Log("Disconnecting...", "WcfClientDisconnect")
             If Not wcfProxy Is Nothing Then
                 LogHelper.Log("Checking state", "WcfClientDisconnect")
-                ' DeRegister and Close run only on an Opened channel. In any other state the
+                ' DeRegister and Abort run only on an Opened channel. In any other state the
                 ' references are just dropped. OnDisconnected is raised even when there was no
                 ' proxy.
                 If CType(wcfProxy, IClientChannel).State = CommunicationState.Opened Then
                     LogHelper.Log("Deregister", "WcfClientDisconnect")
                     wcfProxy.DeRegister(Log.GetInstanceName("UI"))
-                    LogHelper.Log("Close", "WcfClientDisconnect")
-                    CType(wcfProxy, IClientChannel).Close()
+                    LogHelper.Log("Abort", "WcfClientDisconnect")
+                    CType(wcfProxy, IClientChannel).Abort() ' Close hangs on net.tcp under Mono.
                 End If
             End If
             wcfProxy = Nothing

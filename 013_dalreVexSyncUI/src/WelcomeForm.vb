@@ -87,8 +87,8 @@ Public Class WelcomeForm
                         newJob.ClearUnsetValues = True
                         JobHelper.InitializeJob(newJob)
                         value.AddJobRow(newJob)
-                        Dim jm As New Utilities.JobMessage(Sync.Model.SharedConstants.JobCommandType.Add,
-                                                           Sync.Model.SharedConstants.JobSourceType.Localhost, newJob)
+                        Dim jm As New Utilities.JobMessage(Sync.Model.SharedConstants.JobCommandType.Edit,
+                                                           Sync.Model.SharedConstants.JobSourceType.Localhost, newJob, Nothing)
                         MsgSender.SendMessage(jm)
                         Me.Close()
                     Catch ex As Exception

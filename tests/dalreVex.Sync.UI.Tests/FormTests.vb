@@ -11,11 +11,20 @@ Public Class FormTests
     Friend Shared Sub ShowAndClose(Create As Func(Of Form))
         If Vars.Inst.Settings Is Nothing Then Vars.Inst.Settings = FileHelper.GetSettingsDataSet()
         If Vars.Inst.License Is Nothing Then Vars.Inst.License = ApplicationHelper.Check(True)
-        Using f As Form = Create()
-            f.Show()
-            Application.DoEvents()
-            f.Close()
-        End Using
+        ' Mono hands an exception thrown in Load to ThreadException instead of the caller.
+        Dim Failure As Exception = Nothing
+        Dim Handler As New Threading.ThreadExceptionEventHandler(Sub(s, e) Failure = e.Exception)
+        AddHandler Application.ThreadException, Handler
+        Try
+            Using f As Form = Create()
+                f.Show()
+                Application.DoEvents()
+                f.Close()
+            End Using
+        Finally
+            RemoveHandler Application.ThreadException, Handler
+        End Try
+        If Failure IsNot Nothing Then Throw New Exception("Load failed", Failure)
     End Sub
 
     <Fact>

@@ -76,7 +76,7 @@ Partial Friend Class MyApplication
         Try
             ' Logging starts only after the focus check, so a duplicate instance exits without
             ' opening the log. Failures before this point are rethrown without being logged.
-            Log.Instance.InitializeLog("UI", True)
+            Utilities.Log.Instance.InitializeLog("UI", True)
         Catch ex As Exception
             Throw New Exception("Could not initialize log: " & ex.Message, ex)
         End Try
@@ -102,7 +102,7 @@ Partial Friend Class MyApplication
             Try
                 ' A failure here only leaves the debug level unchanged, so it does not stop
                 ' startup.
-                Log.Instance.SetDebug(Vars.Inst.Debug)
+                Utilities.Log.Instance.SetDebug(Vars.Inst.Debug)
             Catch ex As Exception
             End Try
 
@@ -409,14 +409,14 @@ Partial Friend Class MyApplication
     End Sub
 
     Public Overloads Sub LogToUi(ByVal ex As Exception, ByVal Title As String,
-        ByVal ShowInNewWindow As Boolean, ByVal JobID As Guid)
+        Optional ByVal ShowInNewWindow As Boolean = False, Optional ByVal JobID As Guid = Nothing)
 
         LogHelper.Log(ex, Title, JobID)
         DisplayMessage(ex, Title, ShowInNewWindow)
     End Sub
 
     Public Overloads Sub LogToUi(ByVal Message As String, ByVal Title As String,
-        ByVal ShowInNewWindow As Boolean, ByVal JobID As Guid,
+        Optional ByVal ShowInNewWindow As Boolean = False, Optional ByVal JobID As Guid = Nothing,
         Optional ByVal AddToLog As Boolean = True)
 
         If AddToLog Then LogHelper.Log(Message, Title, JobID, TraceEventType.Information)
