@@ -346,6 +346,17 @@ Partial Public Class MainForm
         OAuth.CheckOAuth(OAuthType.QBO)
     End Sub
 
+    Private Sub ConnectToEvernoteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConnectToEvernoteToolStripMenuItem.Click
+        ' GetEvernoteNotebook opens the Evernote session and throws while it is not authenticated.
+        Try
+            ConnectionLocal.GetEvernoteNotebook("")
+            Vars.Inst.Vals.EvernoteConnected = True
+            Vars.Inst.Save()
+        Catch ex As Exception
+            PostException(ex, "Evernote")
+        End Try
+    End Sub
+
     Private Sub DebugToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DebugToolStripMenuItem.Click
         Vars.Inst.Vals.Debug = DebugToolStripMenuItem.Checked
         Vars.Inst.Save()
@@ -377,8 +388,10 @@ Partial Public Class MainForm
         Using dlg As New OpenFileDialog With {.Filter = "XML (*.xml)|*.xml"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             Try
+                Dim file As New DataSet
+                file.ReadXml(dlg.FileName)
                 Dim ds As New JobDataSet
-                ds.ReadXml(dlg.FileName, XmlReadMode.IgnoreSchema)
+                ds.Merge(file.Tables("Job"))
                 Dim row As JobDataSet.JobRow = ds.Job(0)
                 row.JobID = Guid.NewGuid
                 MsgSender.SendMessage(New JobMessage(JobCommandType.Save, JobSourceType.User, row, Nothing))
