@@ -259,6 +259,8 @@ Partial Friend Class MyApplication
     Private Sub StartUp_Vars()
         Vars.Inst.ServiceName = "Sync And Save Service"
         Vars.Inst.UserInterfaceState = UIState.Starting
+        ' The engine asks the UI's sign-in flow for a cloud token it doesn't have yet.
+        FileSystemHelper.OAuthHandler = AddressOf OAuth.CheckOAuth
     End Sub
 
     Private Sub StartUp_CommandLine(ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs)
