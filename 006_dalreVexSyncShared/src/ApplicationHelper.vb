@@ -311,6 +311,7 @@ Public Class ApplicationHelper
                 FileHelper.SaveId(xDoc)
                 FileHelper.SaveAccountsDataSet(Accounts)
             Else
+                LogHelper.Log("The licence server refused serial " & Serial, "Register7", Nothing, TraceEventType.Information)
                 Dim xDoc As New XmlDocument
                 xDoc.LoadXml("<root></root>")
                 FileHelper.SaveId(xDoc)
