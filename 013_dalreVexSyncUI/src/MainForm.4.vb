@@ -193,7 +193,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub DalreVexToolStripButton_Click(sender As Object, e As EventArgs) Handles DalreVexToolStripButton.Click
-        Process.Start(My.Settings.WebSite)
+        OpenInShell(My.Settings.WebSite)
     End Sub
 
     Private Sub StartServiceToolStripButton_Click(sender As Object, e As EventArgs) Handles StartServiceToolStripButton.Click
@@ -266,7 +266,7 @@ Partial Public Class MainForm
         ' Under VB string rules a Nothing URL equals "", so the click does nothing until
         ' NewVersionUrl has a value.
         If NewVersionUrl <> "" Then
-            Process.Start(NewVersionUrl)
+            OpenInShell(NewVersionUrl)
 
         End If
     End Sub
@@ -323,11 +323,11 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub ViewLogToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewLogToolStripMenuItem.Click
-        Process.Start(Utilities.Log.Instance.FullLogFileName)
+        OpenInShell(Utilities.Log.Instance.FullLogFileName)
     End Sub
 
     Private Sub ConfigurationDataToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConfigurationDataToolStripMenuItem.Click
-        Process.Start(My.Computer.FileSystem.SpecialDirectories.AllUsersApplicationData)
+        OpenInShell(My.Computer.FileSystem.SpecialDirectories.AllUsersApplicationData)
     End Sub
 
     Private Sub ConnectToDropboxToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConnectToDropboxToolStripMenuItem.Click
@@ -374,11 +374,11 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub OnlineManualToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OnlineManualToolStripMenuItem.Click
-        Process.Start(My.Settings.OnlineManual)
+        OpenInShell(My.Settings.OnlineManual)
     End Sub
 
     Private Sub ReleaseNotesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ReleaseNotesToolStripMenuItem.Click
-        Process.Start(My.Settings.SupportSite)
+        OpenInShell(My.Settings.SupportSite)
     End Sub
 
     ''' <summary>
@@ -399,6 +399,18 @@ Partial Public Class MainForm
                 PostException(ex, "Import Job")
             End Try
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Opens a file, folder or web page with the program the system has for it. Where none
+    ''' starts, the user is told which target could not be opened.
+    ''' </summary>
+    Private Sub OpenInShell(Target As String)
+        Try
+            Process.Start(Target)
+        Catch ex As Exception
+            PostException(ex, Target)
+        End Try
     End Sub
 
     Private Sub ProcessServiceStatusMessage(Msg As ServiceStatusMessage)
