@@ -472,6 +472,8 @@ Public Class LicenseWizardForm
             f.Activate()
         End If
 
+        ' The wizard was gone through to its end: the main window no longer opens it at start.
+        My.Settings.AccountsDialogCompleted = True
         Me.Close()
     End Sub
 #End Region
