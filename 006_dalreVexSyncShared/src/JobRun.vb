@@ -57,7 +57,7 @@ Public Class JobRun
       SubmissionListManager = New SubmissionListManager(Msg.Job.JobID, Msg.Job.UserName, Msg.Job.TempBeginDate)
 
       'get template text from form code
-      customForm = DFImport.GetFormTemplate(Msg.Job, MsgSender, False)
+      customForm = DFImport.GetFormTemplate(Msg.Job, MsgSender)
 
       Template = DFParser.GetTemplateFromTemplate(customForm, Msg.Job.JobID, Msg.Job.ConvertGridToTable, Msg.Job.ExpandSingleRepeats, Msg.Job.Networkfleet, Msg.Networkfleet, Msg.Job.Fleetmatics, Msg.Fleetmatics)
 
@@ -184,7 +184,7 @@ Public Class JobRun
     Try
       MsgSender.PostStatus(String.Format(My.Resources.General.StatusInitializingJob, Msg.Job.JobName), Msg.Job.JobID)
       SubmissionListManager = New SubmissionListManager(Msg.Job.JobID, Msg.Job.UserName, Msg.Job.BeginDate)
-      Template = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender, False), Msg.Job.JobID, Msg.Job.ConvertGridToTable, Msg.Job.ExpandSingleRepeats, False, Nothing, False, Nothing) 'get template text from form code
+      Template = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender), Msg.Job.JobID, Msg.Job.ConvertGridToTable, Msg.Job.ExpandSingleRepeats) 'get template text from form code
     Catch ex As Exception
       successFlag = False
       LogHelper.Log(ex, title, Msg.Job.JobID)
@@ -262,7 +262,7 @@ Public Class JobRun
       SubmissionListManager = New SubmissionListManager(Msg.Job.JobID, Msg.Job.UserName, Msg.Job.BeginDate)
 
       'get template text from form code
-      customForm = DFImport.GetFormTemplate(Msg.Job, MsgSender, False)
+      customForm = DFImport.GetFormTemplate(Msg.Job, MsgSender)
       Template = DFParser.GetTemplateFromTemplate(customForm, Msg.Job.JobID, Msg.Job.ConvertGridToTable, Msg.Job.ExpandSingleRepeats, Msg.Job.Networkfleet, Msg.Networkfleet, Msg.Job.Fleetmatics, Msg.Fleetmatics)
 
       'define grid field names and types
@@ -514,7 +514,7 @@ Public Class JobRun
       SubmissionListManager = New SubmissionListManager(Msg.Job.JobID, Msg.Job.UserName, Now)
 
       'get template text from form code
-      Dim customForm As String = DFImport.GetFormTemplate(Msg.Job, MsgSender, False)
+      Dim customForm As String = DFImport.GetFormTemplate(Msg.Job, MsgSender)
       Template = DFParser.GetTemplateFromTemplate(customForm, Msg.Job.JobID, Msg.Job.ConvertGridToTable, Msg.Job.ExpandSingleRepeats, Msg.Job.Networkfleet, Msg.Networkfleet, Msg.Job.Fleetmatics, Msg.Fleetmatics)
 
       'define grid field names and types
@@ -707,7 +707,7 @@ Public Class JobRun
       SubmissionListManager = New SubmissionListManager(Msg.Job.JobID, Msg.Job.UserName, Msg.SubmissionList)
 
       'get template text from form code
-      Dim customForm As String = DFImport.GetFormTemplate(Msg.Job, MsgSender, False)
+      Dim customForm As String = DFImport.GetFormTemplate(Msg.Job, MsgSender)
       Template = DFParser.GetTemplateFromTemplate(customForm, Msg.Job.JobID, Msg.Job.ConvertGridToTable, Msg.Job.ExpandSingleRepeats, Msg.Job.Networkfleet, Msg.Networkfleet, Msg.Job.Fleetmatics, Msg.Fleetmatics)
 
       'define grid field names and types
@@ -1254,7 +1254,7 @@ Public Class JobRun
       If ResultTable.Rows.Count > i Then
         MsgSender.PostStatus(String.Format(My.Resources.General.StatusTransforming, Msg.Job.JobName), Msg.Job.JobID)
         SourceRow = ResultTable.Rows(i)
-        Dim Template As DFTemplate = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender, False), Msg.Job.JobID, False, False, False, Nothing, False, Nothing)
+        Dim Template As DFTemplate = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender), Msg.Job.JobID)
         ' The last argument is True for non-flat jobs.
         NewResult = DispatchHelper.GetResultsTable(SchemaDS, Template, Not isFlat)
         NewResult.Clone()
@@ -1389,7 +1389,7 @@ Cleanup:
         ' dispatch loop is skipped and only the NoRecords message is reported.
         If ResultTable.Rows.Count > Num Then
           SourceRow = ResultTable.Rows.Item(Num)
-          Dim Template As DFTemplate = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender, False), Msg.Job.JobID, False, False, False, Nothing, False, Nothing)
+          Dim Template As DFTemplate = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender), Msg.Job.JobID)
           NewResult = DispatchHelper.GetResultsTable(SchemaDS, Template, Not isFlat)
         Else
           Result.AddMessage(My.Resources.General.NoRecords)
@@ -1584,7 +1584,7 @@ Cleanup:
           End Try
           If DispatchRow IsNot Nothing Then
             Result.NewSubmission(rw1.DataPath, 0)
-            Dim Template As DFTemplate = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender, False), Msg.Job.JobID, False, False, False, Nothing, False, Nothing)
+            Dim Template As DFTemplate = DFParser.GetTemplateFromTemplate(DFImport.GetFormTemplate(Msg.Job, MsgSender), Msg.Job.JobID)
             ResultTable = DispatchHelper.GetResultsTable(SchemaDS, Template, Not isFlat)
             Dim PreviousError As Exception
 
