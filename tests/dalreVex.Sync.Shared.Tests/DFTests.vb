@@ -1,6 +1,3 @@
-Imports System.Diagnostics
-Imports System.Net
-Imports System.Net.Sockets
 Imports dalreVex.Sync.Model
 Imports dalreVex.Sync.Shared
 Imports dalreVex.Sync.Utilities
@@ -77,29 +74,7 @@ Public Class DFTests
 
     <Fact>
     Public Sub DownloadJobPathAgainstStandIn()
-        Dim Root As String = AppDomain.CurrentDomain.BaseDirectory
-        While Not IO.File.Exists(IO.Path.Combine(Root, "dalreVexSync.sln"))
-            Root = IO.Path.GetDirectoryName(Root.TrimEnd(IO.Path.DirectorySeparatorChar))
-        End While
-        Dim Data As String = IO.Path.Combine(IO.Path.GetTempPath, "dftests-" & Guid.NewGuid.ToString("N"))
-        My.Computer.FileSystem.CopyDirectory(IO.Path.Combine(Root, "stubs/FormService/sample"), Data)
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        Dim Port As Integer = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
-        Dim Stub As Process = Process.Start(New ProcessStartInfo("mono", """" & IO.Path.Combine(Root, "bin/dalreVex.Stubs.FormService.exe") & """ " & Port & " """ & Data & """") With {.UseShellExecute = False})
-        Try
-            For i As Integer = 1 To 100
-                Try
-                    Using c As New TcpClient("127.0.0.1", Port)
-                    End Using
-                    Exit For
-                Catch ex As SocketException
-                    Threading.Thread.Sleep(100)
-                End Try
-            Next
-            Vars.Inst.Vals.FrontEndUrl = "http://127.0.0.1:" & Port & "/wss"
-            Vars.Inst.Vals.BackEndUrl = Vars.Inst.Vals.FrontEndUrl
+        Using Server As New StandIn
             Dim Bytes As Double = 0
             Const WsID As String = "1001$10$2001$1$77$0$0", WsPW As String = "ws-secret"
 
@@ -115,13 +90,10 @@ Public Class DFTests
                 Dim s As DFObjects.Submission = DFParser.ParseAPIResponse(DFRequest.GetSubmissionResponse(WsID, WsPW, Key, JobID, "t", Nothing, False, Bytes), False, JobID, True, False, False, False, False, False, False, Template, WsID, False).Single
                 Assert.Equal(Key, s.RecordKey)
                 Assert.True(DFRequest.DeleteSubmission(s, New JobResult(JobID, SharedConstants.JobType.Submission, False), JobID, "t", Nothing))
-                Assert.Contains("""read"": true", IO.File.ReadAllText(IO.Path.Combine(Data, "demo/forms/inspection/submissions", Key & ".json")))
+                Assert.Contains("""read"": true", IO.File.ReadAllText(IO.Path.Combine(Server.Data, "demo/forms/inspection/submissions", Key & ".json")))
             Next
             Assert.True(Bytes > 0)
             Assert.Empty(DFParser.ParseAPIResponseKeys(DFRequest.GetSubmissionListResponse(WsID, WsPW, #5/1/2024#, #5/3/2024#, JobID, "t", Nothing, Bytes), False))
-        Finally
-            Stub.Kill()
-            IO.Directory.Delete(Data, True)
-        End Try
+        End Using
     End Sub
 End Class
